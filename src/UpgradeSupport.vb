@@ -1,0 +1,16 @@
+Option Strict Off
+Option Explicit On
+''' <summary>
+''' The engine is created once, the first time this module is used. If that COM class cannot be
+''' created, that first use throws.
+''' </summary>
+Module UpgradeSupport
+	' -----------------------------------------------------------------------------------------------------------------------
+	' 
+	'             DAO 関数へ DBEngine が指定されない場合、すべてこれを参照します。
+	'             
+	'               Alternative for DBEngine
+	'
+	Friend DAODBEngine_definst As Microsoft.Office.Interop.Access.Dao.DBEngine = CType(System.Activator.CreateInstance(System.Runtime.InteropServices.Marshal.GetTypeFromCLSID(New System.Guid("CD7791B9-43FD-42C5-AE42-8DD2811F0419"))), Microsoft.Office.Interop.Access.Dao.DBEngine)
+    'End of Module UpgradeSupport
+End Module
