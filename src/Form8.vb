@@ -96,11 +96,11 @@ Friend Class Form8
         sPath = ""
         rLock = ""
         If Len(Sv.Fdir(1)) >= 4 Then
-            If Right(Sv.Fdir(1), 4) = ".tor" Then
+            If Strings.Right(Sv.Fdir(1), 4) = ".tor" Then
                 rPath = Replace(Sv.Fdir(1), ".tor", ".dat1")
                 sPath = Replace(Sv.Fdir(1), ".tor", ".dat2")
                 rLock = Replace(Sv.Fdir(1), ".tor", ".loc")
-            ElseIf Right(Sv.Fdir(1), 4) = ".tmt" Then
+            ElseIf Strings.Right(Sv.Fdir(1), 4) = ".tmt" Then
                 rPath = Replace(Sv.Fdir(1), ".tmt", ".dat1")
                 sPath = Replace(Sv.Fdir(1), ".tmt", ".dat2")
                 rLock = Replace(Sv.Fdir(1), ".tmt", ".loc")

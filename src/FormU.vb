@@ -993,6 +993,28 @@ Partial Friend Class FormU
             Next
         End If
     End Sub
+    '場所pで最初の空き時間（CHK(t, p) が "1" でない t）を返す　空きなしは -1
+    Private Function First_t(ByVal p As Short) As Short
+        On Error Resume Next
+        Dim t As Short
+
+        First_t = -1
+        For t = 0 To UBound(CHK, 1)
+            If CHK(t, p) <> "1" Then
+                First_t = t
+                Exit Function
+            End If
+        Next t
+    End Function
+    '場所pの使用済み時間を飛ばして t を進め（最終時間まで）、その時間を使用済みにする
+    Private Sub VicCHK(ByRef t As Short, ByRef p As Short)
+        On Error Resume Next
+
+        Do While t >= 0 AndAlso t < UBound(CHK, 1) AndAlso CHK(t, p) = "1"
+            t = t + 1
+        Loop
+        CHK(t, p) = "1"
+    End Sub
     Private Function Maxtget(ByRef l As Short, ByRef p As Short, ByRef t As Short, ByRef id As Short) As Short
         On Error Resume Next
 

@@ -87,7 +87,7 @@ Module Module14
             wk(ix).ΔName = IIf(wk(ix).Tnmtype = "1", Sv.ΔName1, Sv.ΔName3)
             wk(ix).ΔTokuten = Sv.ΔTokuten
             wk(ix).ΔSyozoku = Sv.ΔSyozoku
-            wk(ix).BackColor = vbWhite
+            wk(ix).BackColor = 白色
             wk(ix).XNoPrv = Sv.XNoPrv
             wk(ix).CommentPrv = True
             wk(ix).TangoPrv = True

@@ -1469,6 +1469,20 @@ Module Module16
         Call Search(eg, admin.Tcnt(4), Txt4, SearchTxt)
     End Sub
 
+    ' 現在ページの表示中テキストで SearchTxt を含むものを赤枠で囲む
+    Sub Search(ByRef eg As Object, ByRef cnt As Short, ByRef txt() As txdt, ByRef SearchTxt As String)
+        On Error Resume Next
+        Dim i As Short
+        Dim pen As Pen = New Pen(Color.Red, 2 * TwipsPerPixelX)
+
+        For i = 1 To cnt
+            If txt(i).Visible = "0" And txt(i).Page = NowPage And InStr(txt(i).Text, SearchTxt) > 0 Then
+                eg.DrawRectangle(pen, txt(i).Left_X, txt(i).Top, txt(i).Width, txt(i).Height)
+            End If
+        Next i
+        pen.Dispose()
+    End Sub
+
     Sub Button_Enable_Change(ByRef F As Form, ByVal flg As Boolean)
         On Error Resume Next
         Dim c As Control, C_TypeName As String

@@ -5,8 +5,8 @@ Module Module2
 
         On Error Resume Next
 
-        ' This avoids a doubled backslash when the folder already ends with one.
-        If Right(パス名, 1) = "\" Then
+        ' This avoids a doubled separator when the folder already ends with "\" or "/".
+        If Right(パス名, 1) = "\" Or Right(パス名, 1) = "/" Then
             ファイル名取得 = パス名 & ファイル名
         Else
             ファイル名取得 = パス名 & "\" & ファイル名
@@ -23,14 +23,14 @@ Module Module2
 
         li = 0
         For i = Len(FPath) To 1 Step -1
-            If Mid(FPath, i, 1) = "\" Then
+            If Mid(FPath, i, 1) = "\" Or Mid(FPath, i, 1) = "/" Then
                 li = i
                 Exit For
             End If
         Next
         If li <> 0 Then
-            ' The trailing backslash is kept, so "C:\a\b.txt" gives "C:\a\". Only "\" counts here,
-            ' and a path without one gives "".
+            ' The trailing separator is kept, so "C:\a\b.txt" gives "C:\a\" and "/a/b.txt" gives "/a/".
+            ' A path without "\" or "/" gives "".
             tmp = Mid(FPath, 1, li)
         End If
         DirectoryGet = tmp

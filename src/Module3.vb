@@ -7,9 +7,9 @@ Imports System.Runtime.InteropServices
 Module Module3
 
     ''' <summary>
-    ''' The empty body never runs; calls go to the GetMem4 export of msvbvm60. If that DLL cannot be
-    ''' loaded, the call raises an error that the callers' On Error Resume Next skips. The count
-    ''' then stays 0 and the array is treated as empty.
+    ''' The empty body never runs; calls would go to the GetMem4 export of msvbvm60, which does not
+    ''' exist off Windows. It is no longer called: blkGet and wEt2Et test the array Is Nothing
+    ''' instead.
     ''' </summary>
     <DllImport("msvbvm60", EntryPoint:="GetMem4", CharSet:=CharSet.Ansi, ExactSpelling:=True, SetLastError:=True)>
     Private Sub GetMem4(ByRef Addr As etdt(), ByRef RetVal As Integer)
@@ -664,9 +664,9 @@ Module Module3
 
         On Error Resume Next
         Dim iCount As Integer
-        ' GetMem4 fills iCount with four bytes read through the array reference. A zero is taken
-        ' to mean wEt holds no array yet, so it is sized to one unused slot before UBound is read.
-        GetMem4(wEt, iCount)
+        ' iCount is 0 when wEt holds no array yet, so it is sized to one unused slot before UBound
+        ' is read.
+        iCount = IIf(wEt Is Nothing, 0, 1)
         If iCount = 0 Then
             ReDim wEt(0)
         End If
@@ -754,7 +754,7 @@ Module Module3
         oldEt = CommonUtil.ObjCopy(et)
         Erase et
         Dim iCount As Integer
-        GetMem4(oldEt, iCount)
+        iCount = IIf(oldEt Is Nothing, 0, 1)
         etCnt = 0
         If iCount <> 0 Then
             etCnt = UBound(oldEt)

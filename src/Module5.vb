@@ -1187,7 +1187,7 @@ ill:
         Dim Lx() As Integer
         Erase_dt("TV,BV", ix)
 
-        ModuleB.Bs_To_Obj(BFont(admin.Fontx(9)))
+        ModuleB.Bs_To_Obj(BFont(admin.Fontx(9)), New Font("Arial", 9), 1)
         Fnd = False
         Select Case wk(ix).Tnmtype
             Case "1", "2", "4"

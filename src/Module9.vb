@@ -27,6 +27,18 @@ Module Module9
 	Private L3() As Short
 	Private wLeftS() As Single
 	Private JLine() As jdt
+	' Index constants: font slots (admin.Fontx) of the NI/NN/NS/NO/TP/TG texts, and the admin.lcnt /
+	' admin.Tcnt slots of Lin2, Lin3, Lin4 and TxtA.
+	Public Const VIC名前1 As Short = 1
+	Public Const VIC名前2 As Short = 2
+	Public Const VIC名前3 As Short = 3
+	Public Const VIC名前4 As Short = 4
+	Public Const VIC得点 As Short = 5
+	Public Const VID項目名 As Short = 8
+	Public Const VVictryBox As Short = 2
+	Public Const VLin_name As Short = 3
+	Public Const VJikesiLine As Short = 4
+	Public Const TxtBunkakaiji As Short = 10
 	
 	'-------------------------------------------------
 	'　　Function行数取得(ByVal sStr As String) As Integer　　　　

@@ -394,7 +394,7 @@ Module ModuleB
         FontChange = False
 
         ' The dialog works on a copy, so BFont is untouched when the user cancels.
-        Temp = ObjCopy(BFont(i))
+        Temp = CommonUtil.ObjCopy(BFont(i))
 
         If BsFontCheck(Temp) = True Then
 

@@ -11,6 +11,6 @@ Module UpgradeSupport
 	'             
 	'               Alternative for DBEngine
 	'
-	Friend DAODBEngine_definst As Microsoft.Office.Interop.Access.Dao.DBEngine = CType(System.Activator.CreateInstance(System.Runtime.InteropServices.Marshal.GetTypeFromCLSID(New System.Guid("CD7791B9-43FD-42C5-AE42-8DD2811F0419"))), Microsoft.Office.Interop.Access.Dao.DBEngine)
+	Friend DAODBEngine_definst As Microsoft.Office.Interop.Access.Dao.DBEngine = New Microsoft.Office.Interop.Access.Dao.DBEngine
     'End of Module UpgradeSupport
 End Module

@@ -989,11 +989,31 @@ Bc_EX:
 		sx = 0
 		ex = 0
 		For i = 1 To admin.wkcnt
-			If Zno = wk(i).ZNO And wk(i).kind = kind Then
+			If Zno = wk(i).ZNO And wk(i).kind = kind And wk(i).Visible <> "2" Then
 				If sx = 0 Then sx = i
 				ex = i
 			End If
 		Next 
+	End Sub
+	
+	'ixの属するブロック（同一ZNO・同一kind）の先頭枠sp・最終枠epと枠数　ZNO 0は ix のみ
+	Public Function wakucnt(ByVal ix As Short, ByRef sp As Short, ByRef ep As Short, ByVal kind As Short) As Short
+		On Error Resume Next
+		Call 枠範囲取得(wk(ix).ZNO, kind, sp, ep)
+		If wk(ix).ZNO = 0 Or sp = 0 Then sp = ix : ep = ix
+		wakucnt = ep - sp + 1
+	End Function
+	
+	'ブロック全体か指定枠(ix)のみかを問い、st～edに範囲を返す　ret 2 はキャンセル　1枠のみなら問わない
+	Public Sub wakuMsg(ByRef ret As Short, ByRef st As Short, ByRef ed As Short, ByVal msg As String, ByVal flg As Boolean)
+		Call wakuMsg3(ret, st, ed, "変更する")
+	End Sub
+	
+	Public Sub wakuMsg3(ByRef ret As Short, ByRef st As Short, ByRef ed As Short, ByVal action As String)
+		On Error Resume Next
+		If wakucnt(ix, st, ed, wk(ix).kind) = 1 Then Exit Sub
+		ret = MsgBox("ブロック内の全枠で" & action & "場合は、(Y)を" & vbLf & "指定枠のみで" & action & "場合は、(N)をクリックして下さい", MsgBoxStyle.YesNoCancel)
+		If ret = MsgBoxResult.No Then st = ix : ed = ix
 	End Sub
 	
 	''' <summary>

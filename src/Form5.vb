@@ -1,0 +1,88 @@
+Option Strict Off
+Option Explicit On
+
+''' <summary>
+''' The print window: shows the pages of pd as they will print and prints them. PaperCopies is the
+''' number of copies. PaperOutPage "1" prints only NowPage and anything else prints pages 1 to
+''' admin.Allpage. PaperPrintPg is the page that the next PrintPage draws.
+''' </summary>
+Friend Class Form5
+    Inherits System.Windows.Forms.Form
+
+
+    '**+++++++++++++++++++++++++++++++++++++++++++++++++++++
+    '**　　印刷プレビュー
+    '**+++++++++++++++++++++++++++++++++++++++++++++++++++++
+
+    Private Sub Form5_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
+        On Error Resume Next
+
+        FormOpen処理(Me, F1_FILE_Btn)
+        If PaperCopies < 1 Then PaperCopies = 1
+        Num部数.Value = PaperCopies
+        If PaperOutPage = "1" Then Opt現頁.Checked = True Else Opt全頁.Checked = True
+
+        Call def_to_Printer(Paper, pd)
+        AddHandler pd.BeginPrint, AddressOf pd_BeginPrint
+        AddHandler pd.PrintPage, AddressOf pd_PrintPage
+        ' The preview prints through pd, so it is given pd only after the handlers are attached.
+        プレビュー.Document = pd
+    End Sub
+
+    Private Sub Opt頁_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Opt全頁.CheckedChanged, Opt現頁.CheckedChanged
+        On Error Resume Next
+
+        If sender.Checked = False Then Exit Sub
+        PaperOutPage = IIf(Opt現頁.Checked, "1", "0")
+        プレビュー.InvalidatePreview()
+    End Sub
+
+    Private Sub pd_BeginPrint(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs)
+        PaperPrintPg = IIf(PaperOutPage = "1", NowPage, 1)
+    End Sub
+
+    ''' <summary>
+    ''' Draws page PaperPrintPg in twips. Page positions are twips from the paper's corner, but a
+    ''' printer's Graphics starts at its printable area, so the hard margin is taken back there; the
+    ''' preview's Graphics starts at the paper's corner.
+    ''' </summary>
+    Private Sub pd_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
+        On Error Resume Next
+
+        e.Graphics.PageUnit = GraphicsUnit.Display
+        If Not pd.PrintController.IsPreview Then
+            e.Graphics.TranslateTransform(-e.PageSettings.HardMarginX, -e.PageSettings.HardMarginY)
+        End If
+        e.Graphics.ScaleTransform(100 / 1440, 100 / 1440)
+        Form1.頁描画(e.Graphics, PaperPrintPg, True)
+
+        PaperPrintPg = PaperPrintPg + 1
+        e.HasMorePages = PaperOutPage <> "1" And PaperPrintPg <= admin.Allpage
+    End Sub
+
+    Private Sub Cmd印刷_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Cmd印刷.Click
+        On Error Resume Next
+
+        PaperCopies = Num部数.Value
+        Call def_to_Printer(Paper, pd)
+        pd.PrinterSettings.Copies = PaperCopies
+        ' The preview leaves its own controller on pd, so the printer's is set back first.
+        pd.PrintController = New System.Drawing.Printing.StandardPrintController
+        pd.Print()
+        Me.Close()
+    End Sub
+
+    Private Sub Cmd閉じる_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Cmd閉じる.Click
+        Me.Close()
+    End Sub
+
+    Private Sub Form5_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        On Error Resume Next
+
+        PaperCopies = Num部数.Value
+        RemoveHandler pd.BeginPrint, AddressOf pd_BeginPrint
+        RemoveHandler pd.PrintPage, AddressOf pd_PrintPage
+        FormClose処理(Me, False)
+    End Sub
+
+End Class
