@@ -71,6 +71,14 @@ Friend Class Form1
             Fkind(i) = kindGet(i)
         Next i
 
+        'フォント (枠内の項目ごと)、Box プロパティ
+        For i = 1 To 15
+            フォント.DropDownItems.Add(TitleN(i Mod 15)).Tag = CShort(i Mod 15)
+        Next i
+        Boxプロパティ.DropDownItems.Add("勝者Box").Tag = "BV"
+        Boxプロパティ.DropDownItems.Add("名前Box").Tag = "ON"
+        Boxプロパティ.DropDownItems.Add("ベストBox").Tag = "BT"
+
         '制御情報の既定値
         ReDim Sv.Fdir(8)
         ReDim Sv.Siaijyun(10)
@@ -298,6 +306,8 @@ Friend Class Form1
             Dim ctl As Object = FindControlByFieldName(Me, nm)
             If Not ctl Is Nothing Then ctl.Enabled = True
         Next
+        CmdUndo.Enabled = (tmpNo > 1)
+        CmdRedo.Enabled = (tmpNo < 8 AndAlso tmpix(tmpNo + 1) <> 0)
         CmdPageDelete.Enabled = (admin.Allpage > 1)
         Call CmbMoveEnabledSet(NowPage)
     End Sub
@@ -553,5 +563,121 @@ Friend Class Form1
 
     Private Sub 解除キーの入力_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 解除キーの入力.Click
         Call ShowForm(FormN, 1, Me)
+    End Sub
+    Private Sub Cmd罫線_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Cmd罫線.Click
+        On Error Resume Next
+        Dim sp, ep As Short
+        Call wakucnt(ix, sp, ep, wk(ix).kind)
+        Call 罫線自動描画(sp, ep)
+        Call Screen_Preview(0)
+        Call TmpSave("罫線自動")
+    End Sub
+
+    Private Sub 用紙設定_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 用紙設定.Click
+        Call ShowForm(Form9, 0, Me)
+    End Sub
+
+    Private Sub 罫線自動の設定_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 罫線自動の設定.Click
+        Call ShowForm(FormV, 1, Me)
+    End Sub
+
+    Private Sub ワンクリック罫線の設定_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ワンクリック罫線の設定.Click
+        Call ShowForm(FormY, 1, Me)
+    End Sub
+
+    Private Sub 勝ち上りチーム設定_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 勝ち上りチーム設定.Click
+        Call ShowForm(Form14, 0, Me)
+    End Sub
+
+    Private Sub 枠のサイズ_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 枠のサイズ.Click
+        Call ShowForm(Form6, 0, Me)
+    End Sub
+
+    Private Sub やぐら幅_Click(ByVal sender As Object, ByVal e As EventArgs) Handles やぐら幅.Click
+        Call ShowForm(FormE, 0, Me)
+    End Sub
+
+    Private Sub 位置調整_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 位置調整.Click
+        Call ShowForm(FormW, 0, Me)
+    End Sub
+
+    Private Sub 得点詳細の行間_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 得点詳細の行間.Click
+        Call ShowForm(Form13, 0, Me)
+    End Sub
+
+    Private Sub フォント_DropDownItemClicked(ByVal sender As Object, ByVal e As ToolStripItemClickedEventArgs) Handles フォント.DropDownItemClicked
+        P_idx = e.ClickedItem.Tag
+        P_knd = "W"
+        Call ShowForm(FormD, 0, Me)
+    End Sub
+
+    Private Sub 線種_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 線種.Click
+        Call ShowForm(FormK, 0, Me)
+    End Sub
+
+    Private Sub Boxプロパティ_DropDownItemClicked(ByVal sender As Object, ByVal e As ToolStripItemClickedEventArgs) Handles Boxプロパティ.DropDownItemClicked
+        PrmP = e.ClickedItem.Tag
+        Call ShowForm(FormP, 0, Me)
+    End Sub
+
+    Private Sub コメント挿入_Click(ByVal sender As Object, ByVal e As EventArgs) Handles コメント挿入.Click
+        ActP.id = 0
+        Call ShowForm(FormF, 0, Me)
+    End Sub
+
+    Private Sub 単語挿入_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 単語挿入.Click
+        Call ShowForm(FormL, 0, Me)
+    End Sub
+
+    Private Sub 試合番号設定_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 試合番号設定.Click
+        Call ShowForm(FormX, 0, Me)
+    End Sub
+
+    Private Sub 試合進行予定_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 試合進行予定.Click
+        Call ShowForm(FormU, 0, Me)
+    End Sub
+
+    Private Sub リーグ戦_Click(ByVal sender As Object, ByVal e As EventArgs) Handles リーグ戦.Click
+        Call ShowForm(FormZ, 0, Me)
+    End Sub
+
+    Private Sub 対戦票出力_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 対戦票出力.Click
+        Call ShowForm(FormH, 0, Me)
+    End Sub
+
+    Private Sub 対戦一覧出力_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 対戦一覧出力.Click
+        Call ShowForm(Form12, 0, Me)
+    End Sub
+
+    Private Sub 枠追加_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 枠追加.Click
+        On Error Resume Next
+        Call 表示枠追加(NowPage)
+        Call Lin_Txt_Index()
+        Call Screen_Preview(0)
+        Call TmpSave("枠追加")
+    End Sub
+
+    Private Sub CmdNewPage_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CmdNewPage.Click
+        On Error Resume Next
+        admin.Allpage = admin.Allpage + 1
+        NowPage = admin.Allpage
+        Call 表示枠追加(NowPage)
+        Call Lin_Txt_Index()
+        Call 画面更新()
+        Call TmpSave("ページ追加")
+    End Sub
+
+    Private Sub CmdPageDelete_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CmdPageDelete.Click
+        On Error Resume Next
+        If admin.Allpage <= 1 Then Exit Sub
+        If MsgBox(NowPage & "ページを削除しますか", MsgBoxStyle.OkCancel) <> MsgBoxResult.Ok Then Exit Sub
+        Call RemoveWaku(WakuInPage(NowPage), NowPage)
+        admin.Allpage = admin.Allpage - 1
+        If NowPage > admin.Allpage Then NowPage = admin.Allpage
+        Call Lin_Txt_Index()
+        ix = 0
+        Call 初期表示枠取得(NowPage, True)
+        Call 画面更新()
+        Call TmpSave("ページ削除")
     End Sub
 End Class

@@ -42,18 +42,25 @@ Friend Class Form5
     End Sub
 
     ''' <summary>
-    ''' Draws page PaperPrintPg in twips. Page positions are twips from the paper's corner, but a
-    ''' printer's Graphics starts at its printable area, so the hard margin is taken back there; the
-    ''' preview's Graphics starts at the paper's corner.
+    ''' Draws page PaperPrintPg in twips, which count from the paper's corner. The preview's Graphics
+    ''' starts at the paper's corner and is set in 1/100 inch. A printer's Graphics starts at its
+    ''' printable area, so the hard margin (1/100 inch = 0.72 point) is taken back, and it is set in
+    ''' points (1 twip = 1/20 point), because Mono sizes text on a printer in points whatever the
+    ''' page unit: in 1/100 inch the text came out 100/72 too large and too far from the corner.
     ''' </summary>
     Private Sub pd_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
         On Error Resume Next
 
-        e.Graphics.PageUnit = GraphicsUnit.Display
-        If Not pd.PrintController.IsPreview Then
-            e.Graphics.TranslateTransform(-e.PageSettings.HardMarginX, -e.PageSettings.HardMarginY)
+        ' Mono hands the printer's Graphics on from page to page with its transform kept.
+        e.Graphics.ResetTransform()
+        If pd.PrintController.IsPreview Then
+            e.Graphics.PageUnit = GraphicsUnit.Display
+            e.Graphics.ScaleTransform(100 / 1440, 100 / 1440)
+        Else
+            e.Graphics.PageUnit = GraphicsUnit.Point
+            e.Graphics.TranslateTransform(-e.PageSettings.HardMarginX * 0.72, -e.PageSettings.HardMarginY * 0.72)
+            e.Graphics.ScaleTransform(1 / 20, 1 / 20)
         End If
-        e.Graphics.ScaleTransform(100 / 1440, 100 / 1440)
         Form1.頁描画(e.Graphics, PaperPrintPg, True)
 
         PaperPrintPg = PaperPrintPg + 1

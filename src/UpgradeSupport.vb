@@ -1,8 +1,7 @@
 Option Strict Off
 Option Explicit On
 ''' <summary>
-''' The engine is created once, the first time this module is used. If that COM class cannot be
-''' created, that first use throws.
+''' The engine is created once, the first time this module is used (the DAO stand-in in stubs/).
 ''' </summary>
 Module UpgradeSupport
 	' -----------------------------------------------------------------------------------------------------------------------

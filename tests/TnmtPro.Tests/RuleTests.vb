@@ -7,16 +7,16 @@ Imports Xunit
 Public Class RuleTests
 
     ''' <summary>
-    ''' Frames 1..6: 1 has ZNO 0; 2..4 are the preliminary frames of group 5; 5 is a deleted
-    ''' preliminary frame of that group; 6 is its finals frame (kind 1).
+    ''' Frames 1..7: 1 and 7 have ZNO 0; 2..4 are the preliminary frames of group 5; 5 is a
+    ''' deleted preliminary frame of that group; 6 is its finals frame (kind 1).
     ''' </summary>
     Private Sub 枠設定()
-        Dim ZNO() As Short = {0, 0, 5, 5, 5, 5, 5}
-        Dim kind() As Short = {0, 0, 0, 0, 0, 0, 1}
-        Dim Visible() As String = {"", "0", "0", "0", "0", "2", "0"}
+        Dim ZNO() As Short = {0, 0, 5, 5, 5, 5, 5, 0}
+        Dim kind() As Short = {0, 0, 0, 0, 0, 0, 1, 0}
+        Dim Visible() As String = {"", "0", "0", "0", "0", "2", "0", "0"}
         Dim i As Short
 
-        admin.wkcnt = 6
+        admin.wkcnt = 7
         ReDim wk(admin.wkcnt)
         For i = 1 To admin.wkcnt
             wk(i).ZNO = ZNO(i)
