@@ -17,4 +17,5 @@ Public Class MainWindowTests
         Assert.True(描画あり(wk(1).Left_X - 30, wk(1).Top + 300, 60, 300))
         Assert.False(描画あり(wk(1).Left_X + 300, wk(1).Top + 300, 300, 300))
     End Sub
+
 End Class

@@ -44,4 +44,25 @@ Friend Module 起動
         Next x
         Return False
     End Function
+    ''' <summary>
+    ''' A new document with one bracket of 人数 entrants made through Cmd基本 and Form2 (lines drawn
+    ''' automatically when 罫線 is True, else names only).
+    ''' </summary>
+    Friend Function 組合せ作成(ByVal 人数 As Short, Optional ByVal 罫線 As Boolean = True) As Form1
+        Dim f2 As Form2 = Global.TnmtPro.exe.My.MyProject.Forms.Form2
+        新規().Cmd基本.PerformClick()
+        f2.TxtEntry.Text = 人数
+        イベント(f2, "TxtEntry_Leave")
+        If 罫線 Then f2._OptAuto_1.Checked = True Else f2._OptAuto_2.Checked = True
+        f2.CmdOK.PerformClick()
+        Application.DoEvents()
+        Return 主画面
+    End Function
+
+    ''' <summary>
+    ''' Runs a form's private event handler as the control's event would.
+    ''' </summary>
+    Friend Sub イベント(ByVal f As Object, ByVal name As String, Optional ByVal e As EventArgs = Nothing)
+        f.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.Public).Invoke(f, New Object() {f, If(e, EventArgs.Empty)})
+    End Sub
 End Module
