@@ -558,11 +558,11 @@ Friend Class Form1
     End Sub
 
     Private Sub バージョン情報_Click(ByVal sender As Object, ByVal e As EventArgs) Handles バージョン情報.Click
-        Call ShowForm(FormM, 1, Me)
+        Call ShowForm(FormM, 0, Me)
     End Sub
 
     Private Sub 解除キーの入力_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 解除キーの入力.Click
-        Call ShowForm(FormN, 1, Me)
+        Call ShowForm(FormN, 0, Me)
     End Sub
     Private Sub Cmd罫線_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Cmd罫線.Click
         On Error Resume Next
@@ -670,7 +670,6 @@ Friend Class Form1
     Private Sub CmdPageDelete_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CmdPageDelete.Click
         On Error Resume Next
         If admin.Allpage <= 1 Then Exit Sub
-        If MsgBox(NowPage & "ページを削除しますか", MsgBoxStyle.OkCancel) <> MsgBoxResult.Ok Then Exit Sub
         Call RemoveWaku(WakuInPage(NowPage), NowPage)
         admin.Allpage = admin.Allpage - 1
         If NowPage > admin.Allpage Then NowPage = admin.Allpage
@@ -679,5 +678,82 @@ Friend Class Form1
         Call 初期表示枠取得(NowPage, True)
         Call 画面更新()
         Call TmpSave("ページ削除")
+    End Sub
+    '**+++++++++++++++++++++++++++++++++++++++++++++++++++++
+    '**　　表示の切替 (選択枠のグループ)
+    '**+++++++++++++++++++++++++++++++++++++++++++++++++++++
+    Private Sub 決勝戦の所属を表示_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 決勝戦の所属を表示.Click
+        On Error Resume Next
+        Dim i, P As Short
+        Dim wka As wkdt
+        決勝戦の所属を表示.Checked = Not 決勝戦の所属を表示.Checked
+        For i = 1 To admin.wkcnt
+            If wk(i).ZNO = wk(ix).ZNO And wk(i).kind = 1 Then wk(i).SyozokuVis = IIf(決勝戦の所属を表示.Checked, "1", "0")
+        Next i
+        P = 枠番号取得(ix, 1)
+        If P <> 0 Then Call 決勝データセット(P, wka)
+        Call Screen_Preview(0)
+        Call TmpSave("決勝戦の所属表示")
+    End Sub
+
+    Private Sub 試合番号を表示_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 試合番号を表示.Click
+        On Error Resume Next
+        Dim i, sp, ep As Short
+        試合番号を表示.Checked = Not 試合番号を表示.Checked
+        Call wakucnt(ix, sp, ep, wk(ix).kind)
+        For i = sp To ep
+            wk(i).gmFlg = 試合番号を表示.Checked
+        Next i
+        Call 項目表示切替(Txt3, admin.Tcnt(3), "TO", sp, ep, 試合番号を表示.Checked)
+        Call TmpSave("試合番号表示")
+    End Sub
+
+    Private Sub 試合進行予定を表示_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 試合進行予定を表示.Click
+        On Error Resume Next
+        Dim i, sp, ep As Short
+        試合進行予定を表示.Checked = Not 試合進行予定を表示.Checked
+        Call wakucnt(ix, sp, ep, wk(ix).kind)
+        For i = sp To ep
+            wk(i).SiaiYotei = 試合進行予定を表示.Checked
+        Next i
+        Call 項目表示切替(Txt3, admin.Tcnt(3), "TY", sp, ep, 試合進行予定を表示.Checked)
+        Call TmpSave("試合進行予定表示")
+    End Sub
+
+    Private Sub 棄権者の字消_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 棄権者の字消.Click
+        On Error Resume Next
+        Dim i, sp, ep As Short
+        棄権者の字消.Checked = Not 棄権者の字消.Checked
+        Call wakucnt(ix, sp, ep, wk(ix).kind)
+        For i = sp To ep
+            wk(i).jikesi = 棄権者の字消.Checked
+            Call 字消セット(i)
+        Next i
+        Call Screen_Preview(0)
+        Call TmpSave("棄権者の字消")
+    End Sub
+
+    Private Sub 勝ち上りチーム表示_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 勝ち上りチーム表示.Click
+        On Error Resume Next
+        Dim i, sp, ep, kekka As Short
+        勝ち上りチーム表示.Checked = Not 勝ち上りチーム表示.Checked
+        kekka = Kekka_get()
+        Call wakucnt(ix, sp, ep, wk(ix).kind)
+        For i = sp To ep
+            wk(i).kekka = kekka
+        Next i
+        Call 勝ち上りチーム名表示切替("勝ち上りチーム表示")
+    End Sub
+
+    ''' <summary>
+    ''' Shows or hides the texts of one kind in frames sp..ep (deleted texts stay deleted).
+    ''' </summary>
+    Private Sub 項目表示切替(ByRef txt() As txdt, ByVal cnt As Short, ByVal kind As String, ByVal sp As Short, ByVal ep As Short, ByVal 表示 As Boolean)
+        On Error Resume Next
+        Dim i As Short
+        For i = 1 To cnt
+            If txt(i).kind = kind And txt(i).Wx >= sp And txt(i).Wx <= ep And txt(i).Visible <> "2" Then txt(i).Visible = IIf(表示, "0", "1")
+        Next i
+        Call Screen_Preview(0)
     End Sub
 End Class

@@ -15,6 +15,7 @@ Friend Class Form11
 	Private Sub クリア_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles クリア.Click
         On Error Resume Next
 		
+        CHECK = ""
         Form1.Screen_Preview(0)
 	End Sub
 	

@@ -163,8 +163,8 @@ Module 勝ち上りチーム処理
         For i = 1 To admin.Tcnt(4)
             kno = Txt4(i).Wx
             Txt4(i).Visible = "1"
-            ' Here the third digit is tested; for example, 100 gives "00100".
-            If wk(kno).kekka = -1 Or Mid(Format(wk(kno).kekka, "00000"), 3, 1) = "1" Then
+            ' The second digit (勝ち上りチーム) is tested, as Form14 and ViewChangeTxt do.
+            If wk(kno).kekka = -1 Or Mid(Format(wk(kno).kekka, "00000"), 2, 1) = "1" Then
                 Select Case admin.KTView
                     Case 0
                         Txt4(i).Visible = "0"
