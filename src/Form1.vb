@@ -43,6 +43,10 @@ Friend Class Form1
             AddHandler Rate(i).Click, AddressOf Rate_Click
             表示倍率.DropDownItems.Add(Rate(i))
         Next i
+        For i = 1 To 8
+            AddHandler 四角3(i).MouseDown, AddressOf 四角3_MouseDown
+            AddHandler 四角3(i).MouseUp, AddressOf 四角3_MouseUp
+        Next i
 
         '決定戦
         ReDim 決定戦(UBound(keteisens))
@@ -755,5 +759,376 @@ Friend Class Form1
             If txt(i).kind = kind And txt(i).Wx >= sp And txt(i).Wx <= ep And txt(i).Visible <> "2" Then txt(i).Visible = IIf(表示, "0", "1")
         Next i
         Call Screen_Preview(0)
+    End Sub
+    '**+++++++++++++++++++++++++++++++++++++++++++++++++++++
+    '**　　用紙のマウス操作
+    '**+++++++++++++++++++++++++++++++++++++++++++++++++++++
+    Private 操作 As String          '"W" 枠移動 "T" 文字移動 "L" 罫線・Box移動 "P" 画像移動 "G" 範囲選択 "S" 入替 "H" 拡大縮小
+    Private 選択文字() As txdt       '選択した文字の配列 (ActT の元)
+    Private 選択罫線() As lndt       '選択した罫線・Box の配列 (ActL の元)
+    Private ハンドル As Short
+
+    Private Function 座標X(ByVal px As Integer) As Single
+        座標X = px * TwipsPerPixelX * 100 / admin.SRate
+    End Function
+
+    Private Function 座標Y(ByVal py As Integer) As Single
+        座標Y = py * TwipsPerPixelY * 100 / admin.SRate
+    End Function
+
+    Private Function 範囲内(ByVal x As Single, ByVal y As Single, ByVal l As Single, ByVal t As Single, ByVal w As Single, ByVal h As Single) As Boolean
+        Dim d As Single = 3 * TwipsPerPixelX * 100 / admin.SRate
+        範囲内 = x >= Math.Min(l, l + w) - d And x <= Math.Max(l, l + w) + d And y >= Math.Min(t, t + h) - d And y <= Math.Max(t, t + h) + d
+    End Function
+
+    ''' <summary>
+    ''' Makes the visible item of NowPage under (x, y) the active one: texts first (a name text
+    ''' stands for its name box), then boxes, lines and pictures. Sets ActT / ActL / ActP, act and
+    ''' NowStatus ("T", "B", "L" or "P" and the item's kind) and shows its selection frame.
+    ''' </summary>
+    Private Function 項目選択(ByVal x As Single, ByVal y As Single) As Boolean
+        On Error Resume Next
+        Dim i, k As Short
+        Dim 文字() As Object = {Txt6, Txt7, TxtA, Txt5, Txt3, Txt2, Txt9, Txt4, Txt1}
+        Dim 文字数() As Short = {admin.Tcnt(6), admin.Tcnt(7), admin.Tcnt(10), admin.Tcnt(5), admin.Tcnt(3), admin.Tcnt(2), admin.Tcnt(9), admin.Tcnt(4), admin.Tcnt(1)}
+        Dim 罫線() As Object = {Lin2, Lin3, Lin1, Lin5}
+        Dim 罫線数() As Short = {admin.lcnt(2), admin.lcnt(3), admin.lcnt(1), admin.lcnt(5)}
+        Dim txt() As txdt
+        Dim Lin() As lndt
+
+        項目選択 = True
+        act = New dtF
+        act.x = x : act.y = y : act.dx = x : act.dy = y : act.pg = NowPage
+        For k = 0 To 8
+            txt = 文字(k)
+            For i = 文字数(k) To 1 Step -1
+                If txt(i).Visible = "0" And txt(i).Page = NowPage And 範囲内(x, y, txt(i).Left_X, txt(i).Top, txt(i).Width, txt(i).Height) Then
+                    If k = 8 Then
+                        i = tx(5, txt(i).No, txt(i).Wx)
+                        Lin = Lin3
+                        GoTo 罫線選択
+                    End If
+                    選択文字 = txt : ActT = txt(i)
+                    act.kind = txt(i).kind : act.id = i : act.Wx = txt(i).Wx : act.No = txt(i).No : act.Ft = txt(i).Ft
+                    ActP = act
+                    NowStatus = "T" & txt(i).kind
+                    Call ActiveCtl(txt(i).Left_X, txt(i).Top, txt(i).Width, txt(i).Height, Unt(0))
+                    Exit Function
+                End If
+            Next i
+        Next k
+        For k = 0 To 3
+            Lin = 罫線(k)
+            For i = 罫線数(k) To 1 Step -1
+                If Lin(i).Visible <> "2" And Lin(i).Page = NowPage And 範囲内(x, y, Lin(i).Left_X, Lin(i).Top, Lin(i).Width, Lin(i).Height) Then GoTo 罫線選択
+            Next i
+        Next k
+        For i = admin.Pdcnt To 1 Step -1
+            If picdt(i).Visible = "0" And picdt(i).Page = NowPage And 範囲内(x, y, picdt(i).Left_X, picdt(i).Top, picdt(i).Width, picdt(i).Height) Then
+                act.kind = "P " : act.id = i : act.Wx = picdt(i).Wx
+                ActP = act
+                NowStatus = "P "
+                Call ActiveCtl(picdt(i).Left_X, picdt(i).Top, picdt(i).Width, picdt(i).Height, Unt(0))
+                Call 四角描画3(Unt(0))
+                Exit Function
+            End If
+        Next i
+        項目選択 = False
+        Exit Function
+
+罫線選択:
+        選択罫線 = Lin : ActL = Lin(i)
+        act.kind = Lin(i).kind : act.id = i : act.Wx = Lin(i).Wx : act.No = Lin(i).No : act.Ft = Lin(i).Ft : act.SNo = Lin(i).SNo : act.RL = Lin(i).RL
+        NowStatus = IIf(Lin Is Lin2 Or Lin Is Lin3, "B", "L") & Lin(i).kind
+        Call ActiveCtl(Lin(i).Left_X, Lin(i).Top, Lin(i).Width, Lin(i).Height, Unt(0))
+        If Lin Is Lin2 Then Call 四角描画3(Unt(0))
+    End Function
+
+    Private Sub 用紙_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs) Handles 用紙.MouseDown
+        On Error Resume Next
+        Dim x As Single = 座標X(e.X), y As Single = 座標Y(e.Y)
+        Dim 入替 As Boolean = (Control.ModifierKeys And Keys.Alt) = Keys.Alt
+        用紙.Focus()
+        操作 = ""
+        If e.Button <> MouseButtons.Left Then Exit Sub
+        Call GUnActive()
+        Call UnActive()
+        Dim 辺 As Boolean = WakuOnLine(x, y)
+        If Not 辺 Then Call WakuActive(x, y)
+        If 項目選択(x, y) Then
+            If 入替 And (NowStatus = "BON" Or NowStatus = "TTY") Then 操作 = "S" : Exit Sub
+            If OneKeisen > 0 And NowStatus = "BON" Then
+                Call 名前に罫線追加(0, Nothing)
+            ElseIf OneKeisen > 0 And NowStatus = "LL1" AndAlso 範囲内(x, y, ActL.Left_X + ActL.Width, ActL.Top + ActL.Height, 0, 0) Then
+                Call 横線に罫線追加(act.id, Nothing)
+            Else
+                操作 = Strings.Left(NowStatus, 1)
+            End If
+        ElseIf 辺 Then
+            操作 = "W"
+            act.dx = x : act.dy = y
+        Else
+            操作 = "G"
+            act.dx = x : act.dy = y
+            Grp.LEFT = x : Grp.Top = y : Grp.Width = 0 : Grp.Height = 0
+            Grp.Visible = True
+        End If
+        Call Screen_Preview(0)
+    End Sub
+
+    Private Sub 用紙_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs) Handles 用紙.MouseMove
+        On Error Resume Next
+        If 操作 <> "G" Or e.Button <> MouseButtons.Left Then Exit Sub
+        Grp.LEFT = Math.Min(act.dx, 座標X(e.X)) : Grp.Width = Math.Abs(座標X(e.X) - act.dx)
+        Grp.Top = Math.Min(act.dy, 座標Y(e.Y)) : Grp.Height = Math.Abs(座標Y(e.Y) - act.dy)
+        Call Screen_Preview(0)
+    End Sub
+
+    Private Sub 用紙_MouseUp(ByVal sender As Object, ByVal e As MouseEventArgs) Handles 用紙.MouseUp
+        On Error Resume Next
+        Dim x As Single = 座標X(e.X), y As Single = 座標Y(e.Y)
+        Dim Δx As Single = x - act.dx, Δy As Single = y - act.dy
+        Dim i As Short = act.id
+        Dim s As String = 操作
+        操作 = ""
+        If s = "" Or s = "H" Then Exit Sub
+        If s = "G" Then
+            Call 範囲選択()
+            Exit Sub
+        End If
+        If s = "S" Then
+            Call 入れ替え(x, y)
+            Exit Sub
+        End If
+        If Math.Abs(Δx) < 3 * TwipsPerPixelX And Math.Abs(Δy) < 3 * TwipsPerPixelY Then Exit Sub
+        Select Case s
+            Case "W"
+                wk(ix).Left_X += Δx : wk(ix).Top += Δy
+                Call 枠座標移動(ix, Δx, Δy)
+                Call 表示枠設定(ix)
+            Case "T"
+                選択文字(i).Left_X += Δx : 選択文字(i).Top += Δy
+                If 選択文字(i).kind = "TV" Then Call Move_VictoryBox(選択文字(i))
+                Call ActiveCtl(選択文字(i).Left_X, 選択文字(i).Top, 選択文字(i).Width, 選択文字(i).Height, Unt(0))
+            Case "B", "L"
+                選択罫線(i).Left_X += Δx : 選択罫線(i).Top += Δy
+                If 選択罫線 Is Lin2 Then Call Move_VictoryTxt(選択罫線(i))
+                Call ActiveCtl(選択罫線(i).Left_X, 選択罫線(i).Top, 選択罫線(i).Width, 選択罫線(i).Height, Unt(0))
+            Case "P"
+                picdt(i).Left_X += Δx : picdt(i).Top += Δy
+                Call ActiveCtl(picdt(i).Left_X, picdt(i).Top, picdt(i).Width, picdt(i).Height, Unt(0))
+        End Select
+        Call 四角削除3()
+        Call Screen_Preview(0)
+        Call TmpSave("移動")
+    End Sub
+
+    ''' <summary>
+    ''' Collects the items of NowPage inside the rubber band into grup and shows the group; with
+    ''' one-click lines on, a selected pair of lines is closed (the finals pair makes the champion box).
+    ''' </summary>
+    Private Sub 範囲選択()
+        On Error Resume Next
+        Dim i, k As Short
+        Dim 文字() As Object = {Txt7, Txt6, TxtA, Txt5, Txt3}
+        Dim 文字数() As Short = {admin.Tcnt(7), admin.Tcnt(6), admin.Tcnt(10), admin.Tcnt(5), admin.Tcnt(3)}
+        Dim 罫線() As Object = {Lin1, Lin5, Lin2}
+        Dim 罫線数() As Short = {admin.lcnt(1), admin.lcnt(5), admin.lcnt(2)}
+        Dim txt() As txdt
+        Dim Lin() As lndt
+        gpcnt = 0
+        ReDim grup(0)
+        For k = 0 To 4
+            txt = 文字(k)
+            For i = 1 To 文字数(k)
+                If txt(i).Visible = "0" And txt(i).Page = NowPage And 枠内(txt(i).Left_X, txt(i).Top, txt(i).Width, txt(i).Height) Then
+                    gpcnt += 1 : ReDim Preserve grup(gpcnt)
+                    Call GrupAddT(txt(i), grup(gpcnt))
+                End If
+            Next i
+        Next k
+        For k = 0 To 2
+            Lin = 罫線(k)
+            For i = 1 To 罫線数(k)
+                If Lin(i).Visible = "0" And Lin(i).Page = NowPage And 枠内(Lin(i).Left_X, Lin(i).Top, Lin(i).Width, Lin(i).Height) Then
+                    gpcnt += 1 : ReDim Preserve grup(gpcnt)
+                    Call GrupAddL(Lin(i), grup(gpcnt))
+                    If k = 0 Then ActL = Lin(i)
+                End If
+            Next i
+        Next k
+        For i = 1 To admin.Pdcnt
+            If picdt(i).Visible = "0" And picdt(i).Page = NowPage And 枠内(picdt(i).Left_X, picdt(i).Top, picdt(i).Width, picdt(i).Height) Then
+                gpcnt += 1 : ReDim Preserve grup(gpcnt)
+                Call GrupAddP(picdt(i), grup(gpcnt))
+            End If
+        Next i
+        If gpcnt = 0 Then
+            Call GUnActive()
+            Call Screen_Preview(0)
+            Exit Sub
+        End If
+        If OneKeisen > 0 And ActL.kind = "L1" Then
+            If ActL.Ft >= wk(ix).Fight Then
+                Call 優勝者Boxと最終回戦()
+                Call GUnActive()
+                Call Screen_Preview(0)
+            Else
+                Call やぐら閉じ罫線()
+            End If
+            Exit Sub
+        End If
+        Call GActive()
+        Call Screen_Preview(0)
+    End Sub
+
+    Private Function 枠内(ByVal l As Single, ByVal t As Single, ByVal w As Single, ByVal h As Single) As Boolean
+        枠内 = Math.Min(l, l + w) >= Grp.LEFT And Math.Max(l, l + w) <= Grp.LEFT + Grp.Width And Math.Min(t, t + h) >= Grp.Top And Math.Max(t, t + h) <= Grp.Top + Grp.Height
+    End Function
+
+    ''' <summary>
+    ''' Alt + drag: swaps the entrants of two name boxes, or the texts of two schedule labels.
+    ''' </summary>
+    Private Sub 入れ替え(ByVal x As Single, ByVal y As Single)
+        On Error Resume Next
+        Dim 元 As dtF = act, 元L As lndt = ActL
+        Dim k As Short
+        Dim w As txdt
+        If Not 項目選択(x, y) Then Exit Sub
+        If act.kind <> 元.kind Or (act.id = 元.id And act.Wx = 元.Wx) Then Exit Sub
+        If act.kind = "TY" Then
+            w = Txt3(元.id)
+            Txt3(元.id).Text = Txt3(act.id).Text
+            Txt3(act.id).Text = w.Text
+        Else
+            For k = 1 To 4
+                w = Txt1(tx(k, 元L.No, 元L.Wx))
+                Txt1(tx(k, 元L.No, 元L.Wx)).Text = Txt1(tx(k, ActL.No, ActL.Wx)).Text
+                Txt1(tx(k, 元L.No, 元L.Wx)).regp = Txt1(tx(k, ActL.No, ActL.Wx)).regp
+                Txt1(tx(k, ActL.No, ActL.Wx)).Text = w.Text
+                Txt1(tx(k, ActL.No, ActL.Wx)).regp = w.regp
+            Next k
+            w = Txt1(tx(1, 元L.No, 元L.Wx))
+            Txt1(tx(1, 元L.No, 元L.Wx)).Ft = Txt1(tx(1, ActL.No, ActL.Wx)).Ft
+            Txt1(tx(1, ActL.No, ActL.Wx)).Ft = w.Ft
+        End If
+        Call UnActive()
+        Call Screen_Preview(0)
+        Call TmpSave("入れ替え")
+    End Sub
+
+    Private Sub 四角3_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs)
+        ハンドル = Array.IndexOf(四角3, sender)
+        act.dx = 座標X(sender.Left + e.X) : act.dy = 座標Y(sender.Top + e.Y)
+        操作 = "H"
+    End Sub
+
+    Private Sub 四角3_MouseUp(ByVal sender As Object, ByVal e As MouseEventArgs)
+        On Error Resume Next
+        If 操作 <> "H" Then Exit Sub
+        操作 = ""
+        act.x = 座標X(sender.Left + e.X) : act.y = 座標Y(sender.Top + e.Y)
+        Call ターゲット拡大縮小(Unt(0), ハンドル)
+        If NowStatus = "P " Then
+            picdt(act.id).Left_X = Unt(0).LEFT : picdt(act.id).Top = Unt(0).Top
+            picdt(act.id).Width = Unt(0).Width : picdt(act.id).Height = Unt(0).Height
+        Else
+            選択罫線(act.id).Left_X = Unt(0).LEFT : 選択罫線(act.id).Top = Unt(0).Top
+            選択罫線(act.id).Width = Unt(0).Width : 選択罫線(act.id).Height = Unt(0).Height
+            Call Move_VictoryTxt(選択罫線(act.id))
+        End If
+        Call 四角描画3(Unt(0))
+        Call Screen_Preview(0)
+        Call TmpSave("拡大縮小")
+    End Sub
+
+    ''' <summary>
+    ''' Double-click opens the editor of the selected item.
+    ''' </summary>
+    Private Sub 用紙_DoubleClick(ByVal sender As Object, ByVal e As EventArgs) Handles 用紙.DoubleClick
+        On Error Resume Next
+        操作 = ""
+        Select Case NowStatus
+            Case "BON"
+                Call ShowForm(FormC, 0, Me)
+            Case "TTO", "TTV"
+                Call ShowForm(FormI, 0, Me)
+            Case "TTD"
+                F8CALL = 0
+                Call ShowForm(Form4, 0, Me)
+            Case "BBV", "BBT"
+                PrmP = act.kind
+                Call ShowForm(FormP, 0, Me)
+            Case Else
+                If Strings.Left(NowStatus, 1) = "L" Then
+                    Call ShowForm(FormT, 0, Me)
+                ElseIf Strings.Left(NowStatus, 1) = "T" Then
+                    Call ShowForm(FormF, 0, Me)
+                End If
+        End Select
+    End Sub
+
+    '**+++++++++++++++++++++++++++++++++++++++++++++++++++++
+    '**　　用紙へのドロップ (選手一覧の行、単語)
+    '**+++++++++++++++++++++++++++++++++++++++++++++++++++++
+    Private Sub 用紙_DragEnter(ByVal sender As Object, ByVal e As DragEventArgs) Handles 用紙.DragEnter
+        e.Effect = DragDropEffects.Copy
+    End Sub
+
+    Private Sub 用紙_DragDrop(ByVal sender As Object, ByVal e As DragEventArgs) Handles 用紙.DragDrop
+        On Error Resume Next
+        Dim p As Point = 用紙.PointToClient(New Point(e.X, e.Y))
+        Dim x As Single = 座標X(p.X), y As Single = 座標Y(p.Y)
+        Dim s As String = e.Data.GetData(DataFormats.Text)
+        If NowStatus = "ND" Then Call 名前ドロップ(CShort(s), x, y)
+        If NowStatus = "RT" Then Call 単語ドロップ(s, x, y)
+        NowStatus = ""
+    End Sub
+
+    ''' <summary>
+    ''' Puts row LNo of Form7's list into the name box under (x, y).
+    ''' </summary>
+    Public Sub 名前ドロップ(ByVal LNo As Short, ByVal x As Single, ByVal y As Single)
+        On Error Resume Next
+        Dim i, BNo As Short
+        If Not WakuActive(x, y) Then Exit Sub
+        For i = 1 To admin.lcnt(3)
+            If Lin3(i).Wx = ix And Lin3(i).kind = "ON" And Lin3(i).Visible <> "2" And 範囲内(x, y, Lin3(i).Left_X, Lin3(i).Top, Lin3(i).Width, Lin3(i).Height) Then BNo = Lin3(i).No
+        Next i
+        If BNo = 0 Then Exit Sub
+        Call Form7.ListToEntry(BNo, LNo)
+        Call Form7.ListToBox(LNo, BNo, ix, Form7.NoFlg)
+        Call Screen_Preview(0)
+        Call Form7.StatusBar_Set(0)
+        Call Form7.GridSave("名前ドロップ")
+        Call TmpSave("名前ドロップ", False)
+    End Sub
+
+    ''' <summary>
+    ''' Puts the words dragged from FormL at (x, y) as word texts (Txt7 "CW") with FormL's font and
+    ''' alignment: one text a word, one under the other, or all in one line (改行せず1列).
+    ''' </summary>
+    Public Sub 単語ドロップ(ByVal 単語 As String, ByVal x As Single, ByVal y As Single)
+        On Error Resume Next
+        Dim w As String
+        Dim n As Short
+        If Not WakuActive(x, y) Then Call WakuOnLine(x, y)
+        If Sv.NoLf = "1" Then 単語 = Replace(単語.TrimEnd(Chr(10)), vbLf, "　")
+        For Each w In Split(単語, vbLf)
+            If w <> "" Then
+                admin.Tcnt(7) = admin.Tcnt(7) + 1
+                n = admin.Tcnt(7)
+                ReDim Preserve Txt7(n)
+                Txt7(n).id = n : Txt7(n).kind = "CW" : Txt7(n).Visible = "0" : Txt7(n).VH = "H"
+                Txt7(n).Page = NowPage : Txt7(n).Wx = ix : Txt7(n).Text = w
+                Txt7(n).Fontp = admin.Fontx(7)
+                Txt7(n).kinto = CStr(Array.FindIndex(FormL.SoroeOpt, Function(o) o IsNot Nothing AndAlso o.Checked))
+                Txt7(n).Left_X = x : Txt7(n).Top = y
+                Call テキストサイズ取得(Txt7(n))
+                y = y + Txt7(n).Height
+            End If
+        Next
+        Call Screen_Preview(0)
+        Call TmpSave("単語挿入")
     End Sub
 End Class
