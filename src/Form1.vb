@@ -125,8 +125,6 @@ Friend Class Form1
     ''' </summary>
     Public Sub 新規作成()
         On Error Resume Next
-        Dim i As Short
-
         Erase wk, Txt1, Txt2, Txt3, Txt4, Txt5, Txt6, Txt7, Txt8, Txt9, TxtA, Lin1, Lin2, Lin3, Lin4, Lin5, Lin6
         Erase picdt, BFont, BLine, Bshape, Sinko, reg, et, rt, MSz, NMI, SZptn, txtw, Unt
         admin = New addt
@@ -161,14 +159,21 @@ Friend Class Form1
         Call 表示枠追加(NowPage)
         Call Lin_Txt_Index()
         Sv.Fdir(1) = ""
+        Call 履歴初期化("新規作成")
+    End Sub
 
-        'Undo の初期化
+    ''' <summary>
+    ''' Starts the undo history again with the document as it is now, and shows it.
+    ''' </summary>
+    Private Sub 履歴初期化(ByVal 見出し As String)
+        On Error Resume Next
+        Dim i As Short
         tmpNo = 0 : tmpixc = 0
         For i = 0 To 8
             tmpix(i) = 0 : tmpCaption(i) = ""
         Next i
         Call 画面更新()
-        Call TmpSave("新規作成")
+        Call TmpSave(見出し)
         編集済み = False
     End Sub
 
@@ -463,10 +468,7 @@ Friend Class Form1
         Grp.Visible = False
         Call 用紙と余白設定()
         If 初期表示枠取得(NowPage, True) = 0 Then Call 全頁初期表示枠取得()
-        tmpNo = 0 : tmpixc = 0
-        Call 画面更新()
-        Call TmpSave("ファイル読込")
-        編集済み = False
+        Call 履歴初期化("ファイル読込")
     End Sub
 
     Private Sub 上書き保存_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 上書き保存.Click
