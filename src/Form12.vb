@@ -320,9 +320,8 @@ Friend Class Form12
 		Label3.Text = OUTPath & " に " & FName & "を出力しました"
 		' 51 is Excel's .xlsx format, matching the extension in FName.
 		xlB2.SaveAs(NewPath, 51)
-		Call ExcelClose()
 		' Err is never cleared earlier in this Sub, so this reports the latest error from any
-		' step; 91 is left silent.
+		' step; 91 is left silent. ExcelClose clears Err, so it runs after.
 		Select Case Err.Number
 			Case 0
 			Case 91
@@ -330,6 +329,7 @@ Friend Class Form12
 				Label3.Text = Err.Description & " " & Err.Number
 				System.Windows.Forms.Application.DoEvents()
 		End Select
+		Call ExcelClose()
 		Err.Clear()
 	End Sub
 	Private Sub FormResize(ByRef FPath As String, ByRef FName As String)

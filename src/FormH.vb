@@ -376,8 +376,8 @@ Partial Friend Class FormH
         ' Format 51 is the Excel .xlsx workbook format, which matches the ".xlsx" name built in
         ' Excel_Check.
         xlB2.SaveAs((NewPath), 51)
-        Call ExcelClose()
         ' Error 91 is not shown. Any other error left after saving replaces the status text.
+        ' ExcelClose clears Err, so it runs after.
         Select Case Err.Number()
             Case 0
             Case 91
@@ -385,6 +385,7 @@ Partial Friend Class FormH
                 Label3.Text = Err.Description & " " & Err.Number
                 Application.DoEvents()
         End Select
+        Call ExcelClose()
         Err.Clear()
     End Sub
     Private Sub FormResize(ByRef FPath As String, ByRef FName As String)
@@ -476,7 +477,6 @@ Partial Friend Class FormH
 
         Label3.Text = FPath & " に " & FName & "を出力しました"
         xlB2.SaveAs((NewPath), 52)
-        Call ExcelClose()
         Select Case Err.Number
             Case 0
             Case 91
@@ -484,6 +484,7 @@ Partial Friend Class FormH
                 Label3.Text = Err.Description & " " & Err.Number
                 Application.DoEvents()
         End Select
+        Call ExcelClose()
         Err.Clear()
     End Sub
     Private Function Range_OK(ByRef sStr As String) As Boolean

@@ -63,6 +63,8 @@ Module Module25
                 ' 0 path removes it.
                 .ColumnCount = .ColumnCount + 1
                 NCol = .ColumnCount - 1
+                ' Row 0 gets the lowest key so it stays first: Mono sorts an empty key last.
+                .Rows(0).Cells(NCol).Value = "0000"
                 N = 0
                 sdRow = Nothing
                 For i = 1 To c
@@ -183,6 +185,7 @@ NextI:
                     Next
                 Next
                 kCol = NCol
+                .Rows(0).Cells(kCol).Value = "0000"    ' row 0 first, as above
                 Dim wId As Short = 0            '各所属が何グループ作成されたか？
 
                 For m1 = 1 To c         'ｸﾞﾙｰﾌﾟ作成開始

@@ -198,6 +198,7 @@ Namespace Global.Microsoft.Office.Interop.Excel
 
         ' Get gives the one-cell range at (RowIndex, ColumnIndex) counted from the top-left cell;
         ' Set writes the value into that cell. A text stays text ("3 5 9" is not made a date).
+        ' A cell left of column A or above row 1 is refused with Excel's error 1004.
         Default Public Property Item(RowIndex As Object, ColumnIndex As Object) As Object
             Get
                 Dim r As Integer = r1 + CInt(RowIndex) - 1
@@ -205,6 +206,7 @@ Namespace Global.Microsoft.Office.Interop.Excel
                 Return New Range(ws, r, c, r, c)
             End Get
             Set(value As Object)
+                If r1 + CInt(RowIndex) < 2 Or c1 + CInt(ColumnIndex) < 2 Then Throw New System.Runtime.InteropServices.COMException("アプリケーション定義またはオブジェクト定義のエラーです。", &H800A03EC)
                 Dim cell As IXLCell = ws.Cell(r1 + CInt(RowIndex) - 1, c1 + CInt(ColumnIndex) - 1)
                 If TypeOf value Is String Then
                     cell.SetValue(CStr(value))
