@@ -23,6 +23,8 @@ Public Class CustomComparer
         Dim res As Integer = 0
         Dim r1 As DataGridViewRow = DirectCast(x, DataGridViewRow)
         Dim r2 As DataGridViewRow = DirectCast(y, DataGridViewRow)
+        ' The hidden row 0 of the lists stays first in either order.
+        If r1.Visible <> r2.Visible Then Return CInt(IIf(r1.Visible, 1, -1))
 
         For i As Short = 1 To keyc
             Select Case KeyCol(i)

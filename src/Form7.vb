@@ -846,6 +846,7 @@ Partial Friend Class Form7
                 .Rows(r).Cells(Ncol).Value = KK(Ky)
             Next
 
+            .Rows(0).Cells(Ncol).Value = CShort(0)    ' row 0 first: Mono sorts an empty key last
             .Sort(.Columns(Ncol), System.ComponentModel.ListSortDirection.Ascending)
             .ColumnCount = .ColumnCount - 1
         End With
@@ -1791,10 +1792,11 @@ ErrProc:
         Me.Enabled = False
 
         With NameGrid
-            A1 = wcol
-            ' Clears column wcol from row 1 through the placeholder row.
-            For r = 1 To .RowCount - 1
-                .Rows(r).Cells(A1).Value = ""
+            ' Clears each selected column (KeyCol) from row 1 through the placeholder row.
+            For A1 = 1 To keyc
+                For r = 1 To .RowCount - 1
+                    .Rows(r).Cells(KeyCol(A1)).Value = ""
+                Next
             Next
 
         End With

@@ -379,6 +379,8 @@ ByVal eventArgs As System.EventArgs)
         Else
             sStr = enc.GetString(bytes, blen, bytes.Length - blen)
         End If
+        ' Lines of a Windows file end in CR LF; the splits on Chr(10) want LF alone.
+        sStr = LineFeedUni(sStr)
 
         Dim matches As MatchCollection = Regex.Matches(sStr, """([^""]*)""")
         Dim group1Value As String
@@ -1142,8 +1144,8 @@ ByVal eventArgs As System.EventArgs)
         ImpJudge = True
 
         ' The heading row is excluded by its 1-based record number from the row box. It is checked
-        ' before the skip list.
-        If Check1.Checked Then
+        ' before the skip list. An Access table's headings are its field names, not a record.
+        If Check1.Checked And cKaku <> "mdb" Then
             If IsNumeric(MGyo.Text) Then
                 ngs = CShort(MGyo.Text)
             End If

@@ -258,7 +258,8 @@ Module Module11
 		Next
 		IsAlphabet = True
 	End Function
-	Public Function Nz(ByRef Value As Object, Optional ByVal ValueIfNull As Object = Nothing) As String
+	' ByVal: a ByRef cell value is written back after the call, and Mono raises CellValueChanged then.
+	Public Function Nz(ByVal Value As Object, Optional ByVal ValueIfNull As Object = Nothing) As String
 		On Error Resume Next
 		Dim wValueIfNull As Object
 		Nz = ""
