@@ -237,7 +237,7 @@ Friend Class Form1
         Call WakuGet(pg, wcnt, wno)
         Call TxtNamePrv(eg, wcnt, wno, 0, "")
         Call TxtSglePrv(Txt2, admin.Tcnt(2), pg, eg, 0, "")
-        Call TxtSglePrv(Txt3, admin.Tcnt(3), pg, eg, 0, "")
+        Call TxtMultiPrv(Txt3, admin.Tcnt(3), pg, eg, 0, "")
         Call TxtMultiPrv2(Txt4, admin.Tcnt(4), pg, eg, 0, "")
         Call TxtSglePrv(Txt5, admin.Tcnt(5), pg, eg, 0, "")
         Call TxtMultiPrv(Txt6, admin.Tcnt(6), pg, eg, 0, "")
@@ -661,6 +661,76 @@ Friend Class Form1
         Call Lin_Txt_Index()
         Call Screen_Preview(0)
         Call TmpSave("枠追加")
+    End Sub
+
+    ''' <summary>
+    ''' 枠のコピー remembers the selected frame; 枠の貼り付け copies its contents into the frame
+    ''' selected then, on this page or another.
+    ''' </summary>
+    Private Sub 枠コピー_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 枠コピー.Click
+        Copywk = ix
+        Copypg = NowPage
+    End Sub
+
+    ''' <summary>
+    ''' The selected frame takes the copied frame's settings and a copy of its texts, lines,
+    ''' entries, results and pictures, moved to the selected frame's place; its own contents are
+    ''' deleted first. It becomes a group of its own.
+    ''' </summary>
+    Private Sub 枠貼付_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 枠貼付.Click
+        On Error Resume Next
+        Dim w As wkdt = wk(ix)
+        Dim xx, yy As Single
+        If Copywk = 0 Or Copywk = ix Or Copywk > admin.wkcnt Then Exit Sub
+        Call 枠内容削除(CStr(ix))
+        xx = w.Left_X - wk(Copywk).Left_X : yy = w.Top - wk(Copywk).Top
+        wk(ix) = wk(Copywk)
+        wk(ix).Wx = ix : wk(ix).Page = w.Page : wk(ix).Left_X = w.Left_X : wk(ix).Top = w.Top
+        wk(ix).ZNO = MaxZNo() + 1
+        MSz(ix) = MSz(Copywk)
+        Sinko(ix) = Sinko(Copywk)
+        Call CopyTxt(Txt1, Copywk, admin.Tcnt(1), xx, yy)
+        Call CopyTxt(Txt2, Copywk, admin.Tcnt(2), xx, yy)
+        Call CopyTxt(Txt3, Copywk, admin.Tcnt(3), xx, yy)
+        Call CopyTxt(Txt4, Copywk, admin.Tcnt(4), xx, yy)
+        Call CopyTxt(Txt5, Copywk, admin.Tcnt(5), xx, yy)
+        Call CopyTxt(Txt6, Copywk, admin.Tcnt(6), xx, yy)
+        Call CopyTxt(Txt7, Copywk, admin.Tcnt(7), xx, yy)
+        Call CopyTxt(Txt9, Copywk, admin.Tcnt(9), xx, yy)
+        Call CopyTxt(TxtA, Copywk, admin.Tcnt(10), xx, yy)
+        Call CopyLin(Lin1, Copywk, admin.lcnt(1), xx, yy)
+        Call CopyLin(Lin2, Copywk, admin.lcnt(2), xx, yy)
+        Call CopyLin(Lin3, Copywk, admin.lcnt(3), xx, yy)
+        Call CopyLin(Lin4, Copywk, admin.lcnt(4), xx, yy)
+        Call CopyLin(Lin5, Copywk, admin.lcnt(5), xx, yy)
+        Call CopyEntry(et, Copywk, admin.ecnt)
+        Call CopyResult(rt, Copywk, admin.rcnt)
+        Call CopyPic(Copywk)
+        Call All_Index_Make()
+        Call 表示枠設定(ix)
+        Call Screen_Preview(0)
+        Call TmpSave("枠貼付")
+    End Sub
+
+    ''' <summary>
+    ''' 一括削除: the selected frame goes back to an empty frame; its texts, lines and boxes are
+    ''' deleted in place (Visible "2") and its results removed.
+    ''' </summary>
+    Private Sub 一括削除_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 一括削除.Click
+        On Error Resume Next
+        Call 枠内容削除(CStr(ix))
+        Call WakuClear(ix)
+        Call 枠エントリークリア(CStr(ix))
+        Call Lin_Txt_Index()
+        Call Screen_Preview(0)
+        Call TmpSave("一括削除")
+    End Sub
+
+    Private Sub 枠内容削除(ByVal MSQL As String)
+        On Error Resume Next
+        Call Hidden_dt("N,T,C,L,B,O", MSQL)
+        Call HiddenTxt(Txt4, admin.Tcnt(4), MSQL)
+        Call RemoveResult(MSQL)
     End Sub
 
     Private Sub CmdNewPage_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CmdNewPage.Click

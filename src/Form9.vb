@@ -197,9 +197,9 @@ Friend Class Form9
 		Dim SW As Integer = Screen.PrimaryScreen.Bounds.Width ''スクリーンの幅を取得(スクロール)
 		Dim SH As Integer = Screen.PrimaryScreen.Bounds.Height ''スクリーンの高さを取得(スクロール)
 
-		' These are pixels, compared with the primary screen's bounds.
-		dW = Form1.用紙.Width / TwipsPerPixelX
-		dH = Form1.用紙.Height / TwipsPerPixelY
+		' 用紙's size is already in pixels, compared with the primary screen's bounds.
+		dW = Form1.用紙.Width
+		dH = Form1.用紙.Height
 		If dW > SW Or dH > SH Then
 
 			' Size at 100 percent. A page 2400 wide at SRate 150 gives 1600.
@@ -228,6 +228,7 @@ Friend Class Form9
 						Form1.Rate(nRate).Checked = True
 
 						admin.SRate = Rates(nRate)
+						用紙と余白設定()
 						Exit For
 					End If
 

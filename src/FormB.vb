@@ -28,6 +28,8 @@ Friend Class FormB
 		
 		FB_updt = False
 		wPaper1 = Form9.wPaper
+		' The control arrays are needed below, before ShowForm runs FormB_Load.
+		コントロール配列セット()
 		
 		
 		RemoveHandler Cmb用紙.SelectedIndexChanged, AddressOf Cmb用紙_SelectedIndexChanged

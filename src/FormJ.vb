@@ -40,17 +40,17 @@ Friend Class FormJ
                     Next j
                 Next i
             Else   'ブロック混合以外のとき
-                ' Pair and side are hidden and filled with 0 and "", which CmdOK reads back as
-                ' pair 1, side 1.
+                ' Pair and side are hidden and filled with 1 and "", which CmdOK reads back as
+                ' pair 1, side 1. Rows are numbered like wblk, from 1 for the group's first frame.
                 .Columns(1).Visible = False
                 .Columns(2).Visible = False
                 .Size = New Size(140, 150)
                 Me.Width = (.Width + 20)
                 Me.Height = (.Top + .Height + CmdOK.Height + 60)
                 gcnt = 0
-                For i = sp To UBound(wblk) Step 1
+                For i = 1 To UBound(wblk) Step 1
                     gcnt = gcnt + 1
-                    .Rows.Add(i, 0, "", wblk(gcnt, 1, 1).gyo)
+                    .Rows.Add(i, 1, "", wblk(gcnt, 1, 1).gyo)
                 Next i
             End If
         End With

@@ -673,7 +673,7 @@ ErrL:
         End If
     End Sub
 
-    Public Sub 降順ソート_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Public Sub 降順ソート_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles 降順ソート.Click
         On Error Resume Next
 
         ' Exchange sort on the column last clicked (Selix), using plain string comparison. The
@@ -705,7 +705,7 @@ ErrL:
     ''' <summary>
     ''' Same exchange sort, with the comparison flipped for ascending order.
     ''' </summary>
-    Public Sub 昇順ソート_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Public Sub 昇順ソート_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles 昇順ソート.Click
         Dim WordAry() As String
         Dim ix, ic As Short
         Dim WordCount As Short
@@ -731,10 +731,10 @@ ErrL:
         Next
     End Sub
 
-    Public Sub 貼付_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Public Sub 貼付_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles 貼付.Click
         On Error Resume Next
         Dim tmpWord As String
-        tmpWord = My.Computer.Clipboard.GetText & Chr(1) & CStr(Selix)
+        tmpWord = My.Computer.Clipboard.GetText
         List1(Selix).Items.Add(tmpWord)
     End Sub
 

@@ -242,8 +242,8 @@ Partial Friend Class FormP
 	
 	Private Sub CmbLineKind_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmbLineKind.SelectedIndexChanged
 		On Error Resume Next
-		If Now_NBox.LineKind <= 0 Then Exit Sub
-        Now_NBox.LineKind = CmbLineKind.Items.Item(CmbLineKind.SelectedIndex).ToString
+		If CmbLineKind.SelectedIndex < 0 Then Exit Sub
+        Now_NBox.LineKind = CType(CmbLineKind.SelectedItem, MyList).ItemData
         Line1(1).BorderStyle = Now_NBox.LineKind + 1
 
         Box_Prv()

@@ -97,7 +97,8 @@ Module Module4
             i = i + 1
             ReDim Preserve SzDef(i)
             SzDef(i).SizeName = e.PaperName
-            SzDef(i).Size = e.RawKind
+            ' The printer's user-defined size (0 x 0) comes with RawKind 0 here; it is Size 256 to Form9.
+            SzDef(i).Size = IIf(e.Width = 0 And e.Height = 0, 256, e.RawKind)
             SzDef(i).Height = Int(e.Height * 1440.0F / 100)
             SzDef(i).Width = Int(e.Width * 1440.0F / 100)
             SzDef(i).DisplayName = SzDef(i).SizeName

@@ -55,8 +55,8 @@ Module 汎用
 
         Dim ssH As String = sstr.Substring(0, 2)
         Dim ssM As String = sstr.Substring(3, 2)
-        ' Both bounds are inclusive, so "24:60" is accepted.
-        If CInt(ssH) < 0 Or CInt(ssH) > 24 Or CInt(ssM) < 0 Or CInt(ssM) > 60 Then
+        ' Hours run 0 to 23 and minutes 0 to 59, so "24:00" and "12:60" are refused.
+        If CInt(ssH) < 0 Or CInt(ssH) > 23 Or CInt(ssM) < 0 Or CInt(ssM) > 59 Then
             Exit Function
         End If
         jikoku_Format = True
