@@ -95,6 +95,7 @@ Friend Class Form1
         Sv.BFcnt = 14
         Sv.Navi = 1
         Sv.Auto_draw = "1"
+        Sv.dantai = "0" : Sv.SyosaiName = "0"
         Sv.Tnmtype = "2"
         Sv.VicBoxPrv = "1" : Sv.NameBoxPrv = "1" : Sv.BestBoxPrv = "1"
         Sv.VLR = "0"
@@ -243,7 +244,7 @@ Friend Class Form1
         Call TxtMultiPrv(Txt6, admin.Tcnt(6), pg, eg, 0, "")
         Call TxtMultiPrv(Txt7, admin.Tcnt(7), pg, eg, 0, "")
         Call TxtSglePrv(Txt8, admin.Tcnt(8), pg, eg, 0, "")
-        Call TxtMultiPrv(Txt9, admin.Tcnt(9), pg, eg, 0, "")
+        Call TxtMultiPrv(詳細表示文(), admin.Tcnt(9), pg, eg, 0, "")
         Call TxtMultiPrv(TxtA, admin.Tcnt(10), pg, eg, 0, "")
         If 印刷 Then Exit Sub
 

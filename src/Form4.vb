@@ -61,11 +61,11 @@ Friend Class Form4
 		タスクバー表示切替()
 		GridView1.Refresh()
 		With GridView1
+			.ColumnCount = 8
 			' This leaves only the new-row placeholder. Each loaded row is then added in front of
 			' it.
 			.RowCount = 1
 			
-			.ColumnCount = 8
 			.EnableHeadersVisualStyles = False
 			.DefaultCellStyle.Font = New Font("メイリオ", 9)
 			.RowHeadersVisible = True

@@ -162,7 +162,8 @@ Friend Class Form8
             .ColumnHeadersDefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
             .Columns(0).Visible = False
             .Rows(0).Visible = False
-            .RowTemplate.Height = 18
+            ' Mono draws no text of the 9-point font in rows lower than 20 pixels.
+            .RowTemplate.Height = 20
 
             ' With two players the second block is mirrored (score, win, name and No at columns 8
             ' to 11), so the two scores sit side by side in columns 4 and 8. A "詳細" link column is
@@ -322,6 +323,9 @@ Friend Class Form8
                         N = gl + 7
                         .Rows(y).Cells(N).Value = Txt1(tx(3, P, ix)).Text
                         Maxcol(y) = Maxcol(y) + 1
+                        ' Mono shows the link column's text only in rows that existed when it was
+                        ' set, so each row's link cell holds it as well.
+                        .Rows(y).Cells(15).Value = "詳細"
                         If UBound(F) >= 1 Then
                             gl = gl + 7
                             ' The second player's cells follow the mirrored order set up by
@@ -446,7 +450,7 @@ Friend Class Form8
                         If WkStr <> "" Then
                             If PNo(l(0)) = "" Then
                                 PNo(l(0)) = WkStr
-                                If MaxP < P Then MaxP = P
+                                If MaxP <= UBound(Split(WkStr, ",")) Then MaxP = UBound(Split(WkStr, ",")) + 1
                             End If
                         End If
                     End If
@@ -472,7 +476,7 @@ Friend Class Form8
                         Next i
                         If WkStr <> "" Then
                             PNo(l(0)) = WkStr
-                            If MaxP < P Then MaxP = P
+                            If MaxP <= UBound(Split(WkStr, ",")) Then MaxP = UBound(Split(WkStr, ",")) + 1
                         End If
                     End If
                 End If
@@ -924,15 +928,14 @@ Friend Class Form8
         Dim l(), m() As String
         Dim 得点(), 勝() As String
 
-        CommonOpenSet(CommonDialog1Open, Sv.Fdir(8), Sv.Fdir(1))
+        CommonSaveSet(CommonDialog1Save, Sv.Fdir(8), Sv.Fdir(1))
         '対戦表フォームでの見出しをセットする
         CommonDialog1Save.OverwritePrompt = True
         CommonDialog1Open.Filter = "csv|*.csv"
         CommonDialog1Save.Filter = "csv|*.csv"
 
-        If CommonDialog1Open.ShowDialog() = DialogResult.OK Then
-            CommonDialog1Save.FileName = CommonDialog1Open.FileName
-            Sv.Fdir(8) = CommonDialog1Open.FileName
+        If CommonDialog1Save.ShowDialog() = DialogResult.OK Then
+            Sv.Fdir(8) = CommonDialog1Save.FileName
         Else
             Me.Enabled = True
             Exit Sub
@@ -1098,11 +1101,13 @@ Friend Class Form8
         ReDim rtIx(admin.wkcnt, wx + 3, fx)
         ReDim rtPx(admin.wkcnt, wx + 3)
         ReDim ADflg(admin.wkcnt, wx + 3, fx)
-        If Flg = 1 Then
+        ' Existing results are indexed so that a row for the same frame, round and player replaces
+        ' them. With Flg = 1, matches that already have a mark or score are kept.
+        If admin.rcnt > 0 Then
             For i = 1 To admin.rcnt
                 If IsNumeric(rt(i).Wx) And IsNumeric(rt(i).Ft) And IsNumeric(rt(i).No) Then
                     rtIx(rt(i).Wx, rt(i).Ft, rt(i).No) = i
-                    If rt(i).勝 <> "" Or rt(i).得点 <> "" Then ADflg(rt(i).Wx, rt(i).Ft, rt(i).PNo) = True
+                    If Flg = 1 And (rt(i).勝 <> "" Or rt(i).得点 <> "") Then ADflg(rt(i).Wx, rt(i).Ft, rt(i).PNo) = True
                 End If
             Next i
         End If
@@ -1239,13 +1244,13 @@ Friend Class Form8
         ReDim Txter(admin.wkcnt, wx + 5, fx)
         ReDim Pset(admin.wkcnt, wx + 5)
 
-        ' TxtIx marks existing entries: 1 for present but empty, 2 for present with text. With Flg
-        ' = 1, entries that have text are kept and their rows skipped.
-        If Flg = 1 Then
+        ' TxtIx marks existing entries, which rows for the same frame, round and number replace: 1
+        ' for present, 2 for present with text when Flg = 1, whose rows are then skipped.
+        If admin.Tcnt(9) > 0 Then
             For kx = 1 To admin.Tcnt(9)
                 TxtIx(Txt9(kx).Wx, Txt9(kx).Ft, Txt9(kx).No) = 1
                 Txter(Txt9(kx).Wx, Txt9(kx).Ft, Txt9(kx).No) = kx
-                If Txt9(kx).Text <> "" Then
+                If Flg = 1 And Txt9(kx).Text <> "" Then
                     TxtIx(Txt9(kx).Wx, Txt9(kx).Ft, Txt9(kx).No) = 2
                 End If
             Next kx

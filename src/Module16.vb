@@ -823,6 +823,27 @@ Module Module16
     ''' and 2, field 9 to slots 5 and 6, and field 10 to slot 10. Txt.Height and Txt.Width are then
     ''' set from these maxima.
     ''' </summary>
+    ''' <summary>
+    ''' Txt9 with each result detail ("TD") written as lines "付加 名前 得点-得点 名前", one per bout,
+    ''' in place of its stored "#%" / "#$" records, drawn from the left of its box.
+    ''' </summary>
+    Function 詳細表示文() As txdt()
+        On Error Resume Next
+        Dim i, c As Short
+        Dim w(), f() As String
+        Dim t() As txdt = Txt9.Clone()
+        For i = 1 To admin.Tcnt(9)
+            w = Split(Txt9(i).Text, "#%")
+            t(i).Text = ""
+            t(i).kinto = "0"
+            For c = 0 To UBound(w) - 1
+                f = Split(w(c), "#$")
+                t(i).Text = t(i).Text & IIf(c > 0, vbLf, "") & Trim(f(10) & " " & f(8) & " " & f(3) & "-" & f(7) & " " & f(9))
+            Next c
+        Next i
+        Return t
+    End Function
+
     Sub SyosaiSz(ByRef Txt As txdt, ByRef Szp() As szget, ByRef ix As Short, ByRef fnt As Font)
 
         On Error Resume Next
