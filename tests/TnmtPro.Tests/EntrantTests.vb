@@ -447,6 +447,7 @@ Public Class EntrantTests
     <Fact>
     Public Sub Order_Make_シード番号の位置()
         Dim ord() As Short = Nothing
+        本体()
         ' seed k goes to slot ord(k): 1 and 2 at the ends, 3 and 4 at the other quarters
         Order_Make(8, ord, "0")
         Assert.Equal(New Short() {1, 8, 5, 4, 3, 6, 7, 2}, ord.Skip(1).Take(8).ToArray())
