@@ -7,26 +7,6 @@ Imports Xunit
 ''' its OK path, then the rules those jobs rest on.
 ''' </summary>
 Public Class BracketTests
-    Implements IDisposable
-
-    Private WithEvents 見張り As New Timer With {.Interval = 500, .Enabled = True}
-
-    ''' <summary>
-    ''' A message box that a broken job shows is answered Cancel, No or OK, so the test fails
-    ''' instead of waiting for a click.
-    ''' </summary>
-    Private Sub 見張り_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles 見張り.Tick
-        For Each f As Form In Application.OpenForms
-            If f.Visible And f.GetType().Name = "MessageBoxForm" Then
-                f.Controls.OfType(Of Button)().OrderBy(Function(b) Array.IndexOf({"OK", "No", "Cancel"}, b.Text.Replace("&", ""))).Last().PerformClick()
-                Exit Sub
-            End If
-        Next
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        見張り.Dispose()
-    End Sub
 
     Private Shared ReadOnly Property 画面() As Form1
         Get
@@ -210,20 +190,11 @@ Public Class BracketTests
         Dim f9 As Form9 = Global.TnmtPro.exe.My.MyProject.Forms.Form9
         Dim i As Integer = Array.FindIndex(SzDef, Function(d) d.Size = 256)
         Dim 初期値 As String = ""
-        Dim t As New Timer With {.Interval = 200}
-        Dim n As Integer = 0
-        AddHandler t.Tick, Sub()
-                               Dim fb As FormB = Global.TnmtPro.exe.My.MyProject.Forms.FormB
-                               n += 1
-                               If Not fb.Visible And n < 25 Then Exit Sub
-                               t.Stop()
-                               初期値 = fb._TxtLng_1.Text
-                               fb._TxtLng_1.Text = "300"
-                               fb._TxtLng_2.Text = "400"
-                               fb.CmdOK.PerformClick()
-                               fb.Close()
-                           End Sub
-        t.Start()
+        応答(Sub(fb)
+               初期値 = fb._TxtLng_1.Text
+               fb._TxtLng_1.Text = "300" : fb._TxtLng_2.Text = "400"
+               fb.CmdOK.PerformClick()
+           End Sub)
         f9.Cmb用紙.SelectedIndex = i
         f9.CmdOK.PerformClick()
         Assert.Equal("297", 初期値)

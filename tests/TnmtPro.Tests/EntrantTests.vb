@@ -9,68 +9,12 @@ Imports Xunit
 ''' FormC. The program's MsgBox, InputBox and file dialogs are answered by 応答.
 ''' </summary>
 Public Class EntrantTests
-    Implements IDisposable
 
     Private Shared ReadOnly Property F7 As Form7
         Get
             Return Global.TnmtPro.exe.My.MyProject.Forms.Form7
         End Get
     End Property
-
-    ''' <summary>
-    ''' While a test runs, 番人 answers each modal window with the next answer given to 応答: a
-    ''' button's text clicks it, other text goes into the text or file name box, then OK. A window
-    ''' with no answer that fits is closed (its texts kept in 見た画面), so no test can hang.
-    ''' </summary>
-    Private ReadOnly 番人 As New Timer With {.Interval = 50}
-    Private Shared ReadOnly 答え As New Queue(Of String)
-    Private Shared ReadOnly 見た画面 As New List(Of String)
-
-    Public Sub New()
-        答え.Clear()
-        AddHandler 番人.Tick, AddressOf 答える
-        番人.Start()
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        番人.Dispose()
-    End Sub
-
-    Private Shared Sub 応答(ParamArray a() As String)
-        答え.Clear() : 見た画面.Clear()
-        Array.ForEach(a, AddressOf 答え.Enqueue)
-    End Sub
-
-    Private Shared Sub 答える(ByVal sender As Object, ByVal e As EventArgs)
-        For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToArray()
-            If 読込中(f) Then Continue For
-            見た画面.Add(String.Join("|", f.Controls.Cast(Of Control).Select(Function(c) c.Text)))
-            Dim a As String = If(答え.Count > 0, 答え.Dequeue(), Nothing)
-            Dim b As Button = f.Controls.OfType(Of Button)().FirstOrDefault(Function(x) x.Text = a)
-            Dim tb As Control = f.Controls.OfType(Of TextBox)().FirstOrDefault()
-            If tb Is Nothing Then tb = f.Controls.OfType(Of ComboBox)().FirstOrDefault(Function(x) x.DropDownStyle = ComboBoxStyle.DropDown)
-            If b IsNot Nothing Then
-                b.PerformClick()
-            ElseIf a IsNot Nothing And tb IsNot Nothing And f.AcceptButton IsNot Nothing Then
-                tb.Text = a : f.AcceptButton.PerformClick()
-            Else
-                f.Close()
-            End If
-        Next
-    End Sub
-
-    ''' <summary>
-    ''' True while Mono's file dialog f still reads its folder on a worker thread, which fails
-    ''' (and ends the test run) when the dialog is closed before it is done.
-    ''' </summary>
-    Private Shared Function 読込中(ByVal f As Form) As Boolean
-        Const 隠 As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
-        Dim v As Control = f.Controls.Cast(Of Control)().FirstOrDefault(Function(c) c.GetType().Name = "MWFFileView")
-        If v Is Nothing Then Return False
-        Dim vfs As Object = v.GetType().GetField("vfs", 隠).GetValue(v)
-        Dim w As Threading.Thread = vfs.GetType().GetField("worker", 隠).GetValue(vfs)
-        Return w IsNot Nothing AndAlso w.IsAlive
-    End Function
 
     ''' <summary>
     ''' Form7 opened by Cmd選手 on a list of the given names (and clubs), numbered 1..n.

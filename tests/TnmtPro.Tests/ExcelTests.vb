@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Reflection
 Imports ClosedXML.Excel
 Imports TnmtPro.exe
 Imports Xunit
@@ -100,20 +99,19 @@ Public Class ExcelTests
         Dim f As Form1 = 組合せ作成(4)
         Dim d As String = 保存した大会()
         Dim fm As Form12 = Global.TnmtPro.exe.My.MyProject.Forms.Form12
-        Dim 出た As List(Of String) = 応答()
+        応答()
         f.対戦一覧出力.PerformClick()
         Try
             fm.TxtPath.Text = 一覧雛形(d, False)
             fm.TxtRange.Text = "B3:L4"
             fm.CmdOK.PerformClick()
-            Assert.Equal({"範囲はB3:I3 のように指定してください"}, 出た.ToArray())
+            Assert.Equal({"範囲はB3:I3 のように指定してください"}, 見た画面)
             Assert.False(File.Exists(d & "大会_対戦一覧.xlsx"))
             ' without 会場_1 the venue goes to column 0, which Excel refuses
             fm.TxtRange.Text = "B3:L3"
             fm.CmdOK.PerformClick()
             Assert.EndsWith(" 1004", fm.Label3.Text)
         Finally
-            停止()
             fm.Close()
         End Try
     End Sub
@@ -122,13 +120,12 @@ Public Class ExcelTests
     Public Sub X3_リーグ戦読込でSheet3の名簿から組合せができる()
         Dim f As Form1 = 新規()
         Dim fz As FormZ = Global.TnmtPro.exe.My.MyProject.Forms.FormZ
-        Dim 出た As List(Of String) = 応答(リーグ表(True))
+        応答(リーグ表(True))
         Try
             f.リーグ戦.PerformClick()
             fz.ChkSort.Checked = False
             fz.CmdLeague.PerformClick()
         Finally
-            停止()
             If Not fz.IsDisposed Then fz.Close()
         End Try
         ' 160 teams: two frames of 80 in list order, and the finals frame
@@ -150,15 +147,14 @@ Public Class ExcelTests
     Public Sub X3_Sheet3のないブックは知らせて何も作らない()
         Dim f As Form1 = 新規()
         Dim fz As FormZ = Global.TnmtPro.exe.My.MyProject.Forms.FormZ
-        Dim 出た As List(Of String) = 応答(リーグ表(False))
+        応答(リーグ表(False))
         Try
             f.リーグ戦.PerformClick()
             fz.CmdLeague.PerformClick()
         Finally
-            停止()
             If Not fz.IsDisposed Then fz.Close()
         End Try
-        Assert.Equal({"Sheet3にリーグ戦の勝者を抽出するか、" & vbLf & "又は名簿を記入して下さい"}, 出た.ToArray())
+        Assert.Equal({"OpenFileDialog", "Sheet3にリーグ戦の勝者を抽出するか、" & vbLf & "又は名簿を記入して下さい"}, 見た画面)
         Assert.Equal(CShort(0), wk(1).cnt)
     End Sub
 
@@ -235,41 +231,4 @@ Public Class ExcelTests
         End Using
         Return p
     End Function
-
-    Private 時計 As Timer
-
-    ''' <summary>
-    ''' Answers the program's modal dialogs while a test runs, as a user would: a message box is
-    ''' read and closed (its text goes into the returned list), a file dialog gets ファイル typed in
-    ''' and Open pressed (or is closed). Nothing can be left waiting.
-    ''' </summary>
-    Private Function 応答(Optional ByVal ファイル As String = "") As List(Of String)
-        Dim 出た As New List(Of String)
-        Dim bf As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
-        時計 = New Timer With {.Interval = 100}
-        AddHandler 時計.Tick,
-            Sub()
-                For Each fm As Form In Application.OpenForms
-                    Dim t As Type = fm.GetType()
-                    If t.Name = "MessageBoxForm" Then
-                        出た.Add(t.GetField("msgbox_text", bf).GetValue(fm))
-                        fm.Close()
-                        Exit For
-                    ElseIf t.Name = "DialogForm" Then
-                        Dim dlg As Object = t.GetField("owner", bf).GetValue(fm)
-                        If ファイル = "" Or Not TypeOf dlg Is OpenFileDialog Then fm.Close() : Exit For
-                        CType(GetType(FileDialog).GetField("fileNameComboBox", bf).GetValue(dlg), ComboBox).Text = ファイル
-                        CType(GetType(FileDialog).GetField("openSaveButton", bf).GetValue(dlg), Button).PerformClick()
-                        Exit For
-                    End If
-                Next
-            End Sub
-        時計.Start()
-        Return 出た
-    End Function
-
-    Private Sub 停止()
-        時計.Stop()
-        時計.Dispose()
-    End Sub
 End Class

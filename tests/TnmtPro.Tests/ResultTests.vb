@@ -70,55 +70,6 @@ Public Class ResultTests
         Return s
     End Function
 
-    Private Shared 応答名 As String
-    Private Shared 応答記録 As New List(Of String)
-    Private Shared 応答回数 As New Dictionary(Of Form, Integer)
-
-    ''' <summary>
-    ''' Answers the modal dialogs a menu item shows (a Forms timer ticks inside their message loop):
-    ''' a file dialog gets 応答名 and its Save/Open button (Cancel if it is still open 2 s later), a
-    ''' message box its first button. Each dialog's class or message goes into 応答記録 once. The
-    ''' fields read are Mono's. Clicks wait until the tick returns, so that a dialog they open runs
-    ''' its loop outside the tick.
-    ''' </summary>
-    Private Shared Sub 応答(ByVal sender As Object, ByVal e As EventArgs)
-        Dim 非公開 As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
-        Dim d As Object = Nothing
-        Dim b As Button = Nothing
-        For Each fm As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If Not 応答回数.ContainsKey(fm) Then 応答回数(fm) = 0
-            If fm.GetType().Name = "MessageBoxForm" And 応答回数(fm) = 0 Then
-                応答記録.Add(fm.GetType().GetField("msgbox_text", 非公開).GetValue(fm))
-                b = fm.Controls.OfType(Of Button)().First()
-            ElseIf fm.GetType().Name = "DialogForm" Then
-                d = fm.GetType().GetField("owner", 非公開).GetValue(fm)
-                If 応答回数(fm) = 0 Then
-                    応答記録.Add(d.GetType().Name)
-                    GetType(FileDialog).GetField("fileNameComboBox", 非公開).GetValue(d).Text = 応答名
-                    b = GetType(FileDialog).GetField("openSaveButton", 非公開).GetValue(d)
-                ElseIf 応答回数(fm) = 10 Then
-                    b = GetType(FileDialog).GetField("cancelButton", 非公開).GetValue(d)
-                End If
-            End If
-            If b IsNot Nothing Then fm.BeginInvoke(New Action(AddressOf b.PerformClick))
-            応答回数(fm) += 1
-            b = Nothing
-        Next fm
-    End Sub
-
-    Private Shared Sub 応答付き(ByVal 操作 As Action, Optional ByVal 名前 As String = "")
-        Dim tm As New Timer()
-        応答名 = 名前
-        応答記録.Clear()
-        応答回数.Clear()
-        tm.Interval = 200
-        AddHandler tm.Tick, AddressOf 応答
-        tm.Start()
-        操作()
-        tm.Stop()
-        tm.Dispose()
-    End Sub
-
     Private Shared Function 空のフォルダ(ByVal 名前 As String) As String
         Dim d As String = IO.Path.Combine(IO.Path.GetTempPath(), 名前)
         If IO.Directory.Exists(d) Then IO.Directory.Delete(d, True)
@@ -205,8 +156,8 @@ Public Class ResultTests
 
         ' another PC has entered match 2 as well
         IO.File.WriteAllText(d & "/大会.dat1", Join({"4", "枠番号,回戦,No,勝,得点,ペアNO", "1,1,1,*,3,1", "1,1,2,,1,1", "1,1,3,,0,3", "1,1,4,*,2,3", ""}, vbCrLf))
-        応答付き(AddressOf 結果.cmdUpdt.PerformClick)
-        Assert.Empty(応答記録)
+        応答() : 結果.cmdUpdt.PerformClick()
+        Assert.Empty(見た画面)
         Assert.Equal("1:1*3 1:21 1:30 1:4*2 ", 結果一覧())
         Assert.Equal("*", 勝(2, 9))
         結果.結果を共有する.PerformClick()
@@ -227,23 +178,23 @@ Public Class ResultTests
         Dim 内訳 As String = Txt9(admin.Tcnt(9)).Text
         Dim 入力 As String = 結果一覧()
 
-        応答付き(AddressOf 結果.全データエクスポート.PerformClick, d & "/結果")
-        Assert.Equal({"SaveFileDialog", "全データエクスポート終了"}, 応答記録)
+        応答(d & "/結果") : 結果.全データエクスポート.PerformClick()
+        Assert.Equal({"SaveFileDialog", "全データエクスポート終了"}, 見た画面)
         Assert.True(IO.File.Exists(d & "/結果.ssv"))
         得点(1, "", "")
         得点(2, "", "")
         結果.CmdOK.PerformClick()
         Txt9(admin.Tcnt(9)).Text = ""
         Assert.Equal("", 結果一覧())
-        応答付き(AddressOf 結果.全データインポート.PerformClick, d & "/結果.csv")
-        Assert.Equal({"OpenFileDialog"}, 応答記録)
+        応答(d & "/結果.csv") : 結果.全データインポート.PerformClick()
+        Assert.Equal({"OpenFileDialog"}, 見た画面)
         Assert.Equal(入力, 結果一覧())
         Assert.Equal(CShort(1), admin.Tcnt(9))
         Assert.Equal(内訳, Txt9(1).Text)
         Assert.Equal("*", 勝(1, 3))
 
-        応答付き(AddressOf 結果.一覧出力.PerformClick, d & "/一覧.csv")
-        Assert.Equal({"SaveFileDialog", "一覧出力完了"}, 応答記録)
+        応答(d & "/一覧.csv") : 結果.一覧出力.PerformClick()
+        Assert.Equal({"SaveFileDialog", "一覧出力完了"}, 見た画面)
         Assert.StartsWith("1回戦" & vbCrLf & "No, 名前, 所属, 勝, 得点, VS,No, 名前, 所属, 勝, 得点" & vbCrLf & "1,選手1,,*,3,,2,選手2,,,1," & vbCrLf, IO.File.ReadAllText(d & "/一覧.csv"))
         結果.Close()
     End Sub

@@ -21,9 +21,10 @@ Friend Module 起動
     End Function
 
     ''' <summary>
-    ''' The main window on a new, empty document.
+    ''' The main window on a new, empty document, with no answers left for dialogs.
     ''' </summary>
     Friend Function 新規() As Form1
+        応答()
         本体().新規作成()
         Return 主画面
     End Function
@@ -65,4 +66,58 @@ Friend Module 起動
     Friend Sub イベント(ByVal f As Object, ByVal name As String, Optional ByVal e As EventArgs = Nothing)
         f.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.Public).Invoke(f, New Object() {f, If(e, EventArgs.Empty)})
     End Sub
+
+    Private Const 隠 As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+    Friend ReadOnly 見た画面 As New List(Of String)
+    Private ReadOnly 答え As New Queue(Of Object)
+    Private WithEvents 番人 As New Timer With {.Interval = 100, .Enabled = True}
+
+    ''' <summary>
+    ''' Answers for the program's next modal windows, in order; 見た画面 starts empty.
+    ''' </summary>
+    Friend Sub 応答(ParamArray a() As Object)
+        答え.Clear() : 見た画面.Clear()
+        Array.ForEach(a, AddressOf 答え.Enqueue)
+    End Sub
+
+    ''' <summary>
+    ''' Answers each modal window (MsgBox, InputBox, file dialog, the program's own) with the next
+    ''' answer: a button's text clicks it, a Sub is run on the window, other text goes into its text
+    ''' or file name box, then OK (Open, Save). With no answer that fits a message box gets Cancel,
+    ''' No or OK and any other window is closed, so no test can hang. 見た画面 keeps what each showed:
+    ''' the message, the file dialog's class, else its controls' texts. Clicks wait until the tick
+    ''' returns, so that a window they open runs its loop outside it.
+    ''' </summary>
+    Private Sub 番人_Tick() Handles 番人.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal And x.Visible And Not 読込中(x)).ToArray()
+            Dim t As Type = f.GetType()
+            Dim bs As Button() = f.Controls.OfType(Of Button)().ToArray()
+            Dim tb As Object = f.Controls.Cast(Of Object)().FirstOrDefault(Function(c) TypeOf c Is TextBox Or TypeOf c Is ComboBox AndAlso c.DropDownStyle = ComboBoxStyle.DropDown)
+            Dim a As Object = If(答え.Count > 0, 答え.Dequeue(), "")
+            Dim b As IButtonControl = Nothing
+            見た画面.Add(If(t.Name = "MessageBoxForm", t.GetField("msgbox_text", 隠).GetValue(f), If(t.Name = "DialogForm", t.GetField("owner", 隠).GetValue(f).GetType().Name, String.Join("|", f.Controls.Cast(Of Control).Select(Function(c) c.Text)))))
+            If TypeOf a Is [Delegate] Then
+                f.BeginInvoke(a, f) : Continue For
+            ElseIf bs.Any(Function(x) x.Text = a) Then
+                b = bs.First(Function(x) x.Text = a)
+            ElseIf a <> "" And tb IsNot Nothing Then
+                tb.Text = a : b = f.AcceptButton
+            ElseIf t.Name = "MessageBoxForm" Then
+                b = bs.OrderBy(Function(x) Array.IndexOf({"OK", "No", "Cancel"}, x.Text)).Last()
+            End If
+            If b Is Nothing Then f.Close() Else f.BeginInvoke(New Action(AddressOf b.PerformClick))
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' True while Mono's file dialog f still reads its folder on a worker thread, which fails
+    ''' (and ends the test run) when the dialog is closed before it is done.
+    ''' </summary>
+    Private Function 読込中(ByVal f As Form) As Boolean
+        Dim v As Control = f.Controls.Cast(Of Control)().FirstOrDefault(Function(c) c.GetType().Name = "MWFFileView")
+        If v Is Nothing Then Return False
+        Dim vfs As Object = v.GetType().GetField("vfs", 隠).GetValue(v)
+        Dim w As Threading.Thread = vfs.GetType().GetField("worker", 隠).GetValue(vfs)
+        Return w IsNot Nothing AndAlso w.IsAlive
+    End Function
 End Module
