@@ -316,8 +316,7 @@ Friend Class Form1
             Dim ctl As Object = FindControlByFieldName(Me, nm)
             If Not ctl Is Nothing Then ctl.Enabled = True
         Next
-        CmdUndo.Enabled = (tmpNo > 1)
-        CmdRedo.Enabled = (tmpNo < 8 AndAlso tmpix(tmpNo + 1) <> 0)
+        Call 履歴ボタン設定()
         CmdPageDelete.Enabled = (admin.Allpage > 1)
         Call CmbMoveEnabledSet(NowPage)
     End Sub
@@ -333,9 +332,16 @@ Friend Class Form1
     ''' </summary>
     Public Function Kekka_get() As Short
         On Error Resume Next
-        Dim s As String = IIf(wk(ix).kekka = -1, "11111", Format(wk(ix).kekka, "00000"))
+        Dim s As String = 結果フラグ()
         Mid(s, 2, 1) = IIf(勝ち上りチーム表示.Checked, "1", "0")
         Kekka_get = IIf(Mid(s, 2) = "1111", -1, CShort(s))
+    End Function
+
+    ''' <summary>
+    ''' The selected frame's kekka as its five digits (-1, all shown, as "11111").
+    ''' </summary>
+    Private Function 結果フラグ() As String
+        結果フラグ = IIf(wk(ix).kekka = -1, "11111", Format(wk(ix).kekka, "00000"))
     End Function
 
     Public Sub Page_Move(ByVal a As Boolean, ByVal b As Boolean)
@@ -372,7 +378,7 @@ Friend Class Form1
 
     Public Sub Form_Change_by_Waku()
         On Error Resume Next
-        Dim s As String = IIf(wk(ix).kekka = -1, "11111", Format(wk(ix).kekka, "00000"))
+        Dim s As String = 結果フラグ()
         試合番号を表示.Checked = wk(ix).gmFlg
         試合進行予定を表示.Checked = wk(ix).SiaiYotei
         棄権者の字消.Checked = wk(ix).jikesi
@@ -413,16 +419,18 @@ Friend Class Form1
         Call All_Index_Make()
         ix = wix : NowPage = wpg
         Call 表示枠設定(ix)
-        If flag Then
-            CmdUndo.Enabled = (tmpNo > 1)
-            CmdRedo.Enabled = (tmpNo < 8 AndAlso tmpix(tmpNo + 1) <> 0)
-        End If
+        If flag Then Call 履歴ボタン設定()
         ToolTip1.SetToolTip(CmdUndo, tmpCaption(tmpNo) & "をやり直す")
         ToolTip1.SetToolTip(CmdRedo, tmpCaption(tmpNo + 1) & "に戻す")
         Call 用紙と余白設定()
         Call CmbPageListSet(admin.Allpage, NowPage)
         Call CmbMoveEnabledSet(NowPage)
         Call Screen_Preview(0)
+    End Sub
+
+    Private Sub 履歴ボタン設定()
+        CmdUndo.Enabled = (tmpNo > 1)
+        CmdRedo.Enabled = (tmpNo < 8 AndAlso tmpix(tmpNo + 1) <> 0)
     End Sub
 
     Private Sub CmdUndo_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CmdUndo.Click

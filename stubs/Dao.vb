@@ -37,7 +37,12 @@ Namespace Global.Microsoft.Office.Interop.Access.Dao
         ' Name is a sheet name, with or without the trailing "$". Cell texts are read as text;
         ' an empty cell gives DBNull.
         Public Function OpenRecordset(Name As String) As Recordset
-            Dim ws As IXLWorksheet = book.Worksheet(Name.TrimEnd("$"c))
+            Return New Recordset(SheetRows(book.Worksheet(Name.TrimEnd("$"c))))
+        End Function
+
+        ' Every row of the sheet's used range from row 1 and column 1, cell texts as text and
+        ' DBNull for an empty cell (also read by the OleDb stand-in).
+        Friend Shared Function SheetRows(ws As IXLWorksheet) As List(Of Object())
             Dim rows As New List(Of Object())
             Dim used As IXLRange = ws.RangeUsed()
             If used IsNot Nothing Then
@@ -52,7 +57,7 @@ Namespace Global.Microsoft.Office.Interop.Access.Dao
                     rows.Add(values)
                 Next
             End If
-            Return New Recordset(rows)
+            Return rows
         End Function
 
         Public Sub Close()

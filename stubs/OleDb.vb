@@ -109,20 +109,12 @@ Namespace Global.System.Data.OleDb
 
         Private Sub FillFromExcel(dt As DataTable, sheetName As String)
             Using wb As New XLWorkbook(connection.DataSource)
-                Dim ws As IXLWorksheet = wb.Worksheet(sheetName)
-                Dim used As IXLRange = ws.RangeUsed()
-                If used Is Nothing Then Exit Sub
-                Dim lastRow As Integer = used.RangeAddress.LastAddress.RowNumber
-                Dim lastCol As Integer = used.RangeAddress.LastAddress.ColumnNumber
-                For c As Integer = 1 To lastCol
+                Dim rows As List(Of Object()) = Global.Microsoft.Office.Interop.Access.Dao.Database.SheetRows(wb.Worksheet(sheetName))
+                If rows.Count = 0 Then Exit Sub
+                For c As Integer = 1 To rows(0).Length
                     dt.Columns.Add("F" & c, GetType(String))
                 Next
-                For r As Integer = 1 To lastRow
-                    Dim values(lastCol - 1) As Object
-                    For c As Integer = 1 To lastCol
-                        Dim text As String = ws.Cell(r, c).GetFormattedString()
-                        values(c - 1) = If(text = "", CObj(DBNull.Value), text)
-                    Next
+                For Each values As Object() In rows
                     dt.Rows.Add(values)
                 Next
             End Using
