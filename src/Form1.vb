@@ -417,7 +417,7 @@ Friend Class Form1
         Call FileRead(0, True)
         InStream.Close()
         Call All_Index_Make()
-        ix = wix : NowPage = wpg
+        ix = Math.Min(wix, admin.wkcnt) : NowPage = Math.Min(wpg, admin.Allpage)
         Call 表示枠設定(ix)
         If flag Then Call 履歴ボタン設定()
         ToolTip1.SetToolTip(CmdUndo, tmpCaption(tmpNo) & "をやり直す")
@@ -425,6 +425,7 @@ Friend Class Form1
         Call 用紙と余白設定()
         Call CmbPageListSet(admin.Allpage, NowPage)
         Call CmbMoveEnabledSet(NowPage)
+        CmdPageDelete.Enabled = (admin.Allpage > 1)
         Call Screen_Preview(0)
     End Sub
 
@@ -445,11 +446,33 @@ Friend Class Form1
     '**　　ファイル
     '**+++++++++++++++++++++++++++++++++++++++++++++++++++++
     Private Sub 新規作成_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 新規.Click
+        If Not 保存確認() Then Exit Sub
         Call 新規作成()
+    End Sub
+
+    ''' <summary>
+    ''' With unsaved changes (編集済み), asks whether to save them first: Yes saves as 上書き保存
+    ''' does, No goes on; False when the user stays (Cancel, or the save was not made).
+    ''' </summary>
+    Private Function 保存確認() As Boolean
+        保存確認 = True
+        If Not 編集済み Then Exit Function
+        Select Case MsgBox("トーナメント表は変更されています。" & vbLf & "保存しますか？", MsgBoxStyle.YesNoCancel)
+            Case MsgBoxResult.Yes
+                Call 上書き保存_Click(上書き保存, EventArgs.Empty)
+                保存確認 = Not 編集済み
+            Case MsgBoxResult.Cancel
+                保存確認 = False
+        End Select
+    End Function
+
+    Private Sub Form1_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
+        e.Cancel = Not 保存確認()
     End Sub
 
     Private Sub 開く_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 開く.Click, CmdOpn.Click
         On Error Resume Next
+        If Not 保存確認() Then Exit Sub
         Call CommonOpenSet(CommonDialog1Open, Sv.Fdir(1), "")
         If CommonDialog1Open.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
         Call ファイル読込(CommonDialog1Open.FileName)
@@ -457,17 +480,26 @@ Friend Class Form1
 
     ''' <summary>
     ''' Reads a tournament file: the saved format first, the older record format if that fails.
+    ''' When neither reads it (no page read), says so and puts back the open document from its undo
+    ''' snapshot.
     ''' </summary>
     Public Sub ファイル読込(ByVal FName As String)
         On Error Resume Next
         Dim FNo As Integer
+        Dim 結果 As Short
         InStream = New FileStream(FName, FileMode.Open)
         If FileRead(0, False) = -1 Then
             InStream.Close()
             FNo = FreeFile()
             FileOpen(FNo, FName, OpenMode.Binary)
-            Call FileRead(FNo, False)
+            結果 = FileRead(FNo, False)
             FileClose(FNo)
+            '古い形式は短いファイルでも読めてしまうので、ページが無ければ読めなかったとする
+            If 結果 = -1 Or admin.Allpage < 1 Then
+                MsgBox(FileNameGet(FName) & " はトーナメントファイルとして読み込めません")
+                Call 一時ファイル読込(True)
+                Exit Sub
+            End If
         End If
         InStream.Close()
         Call 過去修正()
@@ -755,7 +787,7 @@ Friend Class Form1
     Private Sub CmdPageDelete_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CmdPageDelete.Click
         On Error Resume Next
         If admin.Allpage <= 1 Then Exit Sub
-        Call RemoveWaku(WakuInPage(NowPage), NowPage)
+        Call RemoveWaku("", NowPage, WakuInPage(NowPage))
         admin.Allpage = admin.Allpage - 1
         If NowPage > admin.Allpage Then NowPage = admin.Allpage
         Call Lin_Txt_Index()
@@ -942,7 +974,8 @@ Friend Class Form1
                 Call 名前に罫線追加(0, Nothing)
             ElseIf OneKeisen > 0 And NowStatus = "LL1" AndAlso 範囲内(x, y, ActL.Left_X + ActL.Width, ActL.Top + ActL.Height, 0, 0) Then
                 Call 横線に罫線追加(act.id, Nothing)
-            Else
+            ElseIf NowStatus <> "BON" Then
+                '名前Box は座標更新が枠の位置から置くので、ドラッグでは動かさない
                 操作 = Strings.Left(NowStatus, 1)
             End If
         ElseIf 辺 Then
@@ -1171,7 +1204,7 @@ Friend Class Form1
     ''' </summary>
     Public Sub 名前ドロップ(ByVal LNo As Short, ByVal x As Single, ByVal y As Single)
         On Error Resume Next
-        Dim i, BNo As Short
+        Dim i, BNo, tyagura As Short
         If Not WakuActive(x, y) Then Exit Sub
         For i = 1 To admin.lcnt(3)
             If Lin3(i).Wx = ix And Lin3(i).kind = "ON" And Lin3(i).Visible <> "2" And 範囲内(x, y, Lin3(i).Left_X, Lin3(i).Top, Lin3(i).Width, Lin3(i).Height) Then BNo = Lin3(i).No
@@ -1179,6 +1212,11 @@ Friend Class Form1
         If BNo = 0 Then Exit Sub
         Call Form7.ListToEntry(BNo, LNo)
         Call Form7.ListToBox(LNo, BNo, ix, Form7.NoFlg)
+        '全ドロップと同じく、フォントと枠内の座標を合わせる
+        Call 最適フォント設定(ix, ix)
+        tmpwk = wk(ix) : tmpMSz = MSz(ix) : tyagura = MSz(ix).yagura : MSz(ix).yagura = "0"
+        Call 座標更新(ix)
+        MSz(ix).yagura = tyagura
         Call Screen_Preview(0)
         Call Form7.StatusBar_Set(0)
         Call Form7.GridSave("名前ドロップ")

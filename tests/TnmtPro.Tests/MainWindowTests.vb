@@ -28,6 +28,12 @@ Public Class MainWindowTests
     Public Sub M2_新規作成で空の1枠に戻る()
         組合せ作成(4)
         Assert.Equal(CShort(4), wk(1).cnt)
+        ' unsaved changes: Cancel keeps the document, No goes on
+        応答("Cancel")
+        画面.新規.PerformClick()
+        Assert.Contains("保存しますか", 見た画面(0))
+        Assert.Equal(CShort(4), wk(1).cnt)
+        応答("No")
         画面.新規.PerformClick()
         Assert.Equal(CShort(1), admin.wkcnt)
         Assert.Equal(CShort(0), wk(1).cnt)
@@ -46,6 +52,15 @@ Public Class MainWindowTests
         画面.ファイル読込(path)
         Assert.Equal(path, Sv.Fdir(1))
         Assert.Equal(CShort(4), wk(1).cnt)
+        Assert.Equal("山田", Txt1(tx(2, 1, 1)).Text)
+        Assert.Contains("M3試験", 画面.Text)
+        ' a file that is no tournament file: a message, and the open document stays
+        Dim bad As String = IO.Path.Combine(IO.Path.GetTempPath(), "M4試験.tor")
+        IO.File.WriteAllText(bad, "a,b" & vbCrLf & "c,d" & vbCrLf)
+        応答()
+        画面.ファイル読込(bad)
+        Assert.Contains("読み込めません", 見た画面(0))
+        Assert.Equal(path, Sv.Fdir(1))
         Assert.Equal("山田", Txt1(tx(2, 1, 1)).Text)
         Assert.Contains("M3試験", 画面.Text)
     End Sub
@@ -92,9 +107,17 @@ Public Class MainWindowTests
     Public Sub M8_ページの追加_移動_削除()
         組合せ作成(4)
         画面.CmdNewPage.PerformClick()
+        ' undo of a page added: page 1 of 1 is shown again
+        画面.CmdUndo.PerformClick()
+        Assert.Equal(CShort(1), NowPage)
+        Assert.Equal(0, 画面.CmbPage.SelectedIndex)
+        Assert.False(画面.CmdPageDelete.Enabled)
+        画面.CmdRedo.PerformClick()
+        画面.CmdNext.PerformClick()
         Assert.Equal(CShort(2), admin.Allpage)
         Assert.Equal(CShort(2), NowPage)
         Assert.Equal(CShort(2), wk(ix).Page)
+        本体().単語ドロップ("語", wk(ix).Left_X + 500, wk(ix).Top + 500)
         画面.CmdPrev.PerformClick()
         Assert.Equal(CShort(1), NowPage)
         画面.CmdPageDelete.PerformClick()
@@ -102,6 +125,8 @@ Public Class MainWindowTests
         Assert.Equal(CShort(1), admin.wkcnt)
         Assert.Equal(CShort(0), wk(1).cnt)
         Assert.Equal(CShort(1), wk(1).Page)
+        ' the items of the later page move down with their frame
+        Assert.Equal(CShort(1), Txt7(admin.Tcnt(7)).Page)
     End Sub
 
     <Fact>

@@ -43,10 +43,11 @@ Public Class SheetMouseTests
     Public Sub S2_名前欄を選びダブルクリックで選手編集_範囲選択でグループ()
         組合せ作成(4)
         Dim b As lndt = 名前Box(2)
-        マウス("MouseDown", b.Left_X + b.Width / 2, b.Top + b.Height / 2)
-        マウス("MouseUp", b.Left_X + b.Width / 2, b.Top + b.Height / 2)
+        ' a name box is selected, but a drag does not move it off its slot
+        ドラッグ(b.Left_X + b.Width / 2, b.Top + b.Height / 2, b.Left_X + b.Width / 2 + 567, b.Top + b.Height / 2)
         Assert.Equal("BON", NowStatus)
         Assert.Equal(CShort(2), ActL.No)
+        Assert.Equal(b.Left_X, 名前Box(2).Left_X)
         Assert.True(Unt(0).Visible)
         イベント(本体(), "用紙_DoubleClick")
         Assert.True(Global.TnmtPro.exe.My.MyProject.Forms.FormC.Visible)
@@ -86,10 +87,16 @@ Public Class SheetMouseTests
         本体().Cmd選手.PerformClick()
         f7.NameGrid.Rows.Insert(1, 1)
         f7.NameGrid.Rows(1).Cells(2).Value = "山田"
+        f7.NameGrid.Rows(1).Cells(3).Value = "関東"
         Dim b As lndt = 名前Box(3)
         NowStatus = "ND"
         ドロップ("1", b.Left_X + b.Width / 2, b.Top + b.Height / 2)
         Assert.Equal("山田", Txt1(tx(2, 3, 1)).Text)
+        ' the frame is refitted: the affiliation, measured, stands after the name inside its box
+        Dim n As txdt = Txt1(tx(2, 3, 1)), s As txdt = Txt1(tx(3, 3, 1))
+        b = 名前Box(3)
+        Assert.True(s.Width > 0)
+        Assert.InRange(s.Left_X, n.Left_X + n.Width, b.Left_X + b.Width - s.Width)
         f7.Close()
     End Sub
 
