@@ -69,15 +69,15 @@ Friend Class Form1
         S1 = mm3 : S2 = mm3 : S3 = mm05 : S4 = mm3 : S5 = mm3
 
         'フォント種別と名称 (FontChange と同じ並び)
-        TitleN = Split("結果詳細,番号,名前,所属,その他,得点,試合番号,単語,ページ数,優勝者,コメント,現在時刻,試合進行予定表,分割日付,勝ち上がりチーム名", ",")
+        TitleN = Split("結果詳細,名前欄,名前,所属,その他,得点,試合番号,単語,ページ数,優勝者,コメント,現在時刻,試合進行予定表,分割日付,勝ち上がりチーム名", ",")
         ReDim Fkind(UBound(TitleN))
         For i = 0 To UBound(Fkind)
             Fkind(i) = kindGet(i)
         Next i
 
-        'フォント (枠内の項目ごと)、Box プロパティ
+        'フォント (枠内の項目ごと、名前欄 1 が番号・名前・所属・その他を兼ねる)、Box プロパティ
         For i = 1 To 15
-            フォント.DropDownItems.Add(TitleN(i Mod 15)).Tag = CShort(i Mod 15)
+            If i < 2 Or i > 4 Then フォント.DropDownItems.Add(TitleN(i Mod 15)).Tag = CShort(i Mod 15)
         Next i
         Boxプロパティ.DropDownItems.Add("勝者Box").Tag = "BV"
         Boxプロパティ.DropDownItems.Add("名前Box").Tag = "ON"

@@ -206,9 +206,12 @@ Public Class BracketTests
     <Fact>
     Public Sub B6_フォント_線種_Box_選択線のプロパティ()
         組合せ作成(8)
+        ' The name group 1 takes 番号, 名前, 所属 and その他 (2 to 4), which have no item of their own.
+        Assert.Empty(画面.フォント.DropDownItems.Cast(Of ToolStripItem).Where(Function(x) CShort(x.Tag) >= 2 And CShort(x.Tag) <= 4))
         Dim it As ToolStripItem = 画面.フォント.DropDownItems.Cast(Of ToolStripItem).First(Function(x) CShort(x.Tag) = 1)
         it.PerformClick()
         Dim fd As FormD = Global.TnmtPro.exe.My.MyProject.Forms.FormD
+        Assert.Equal("第1枠の名前欄フォント・文字間隔", fd.Text)
         fd._Check2_2.Checked = True
         fd.文字間隔.Text = "50"
         fd.CmdOK.PerformClick()
