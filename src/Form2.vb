@@ -793,7 +793,7 @@ Friend Class Form2
         For ff = sp To fe
             For ss = 1 To wtmp.Paircnt
                 For jj = 1 To wtmp.Blockcnt
-                    wblk(ff, ss, jj).gyo = Tmp(gg)
+                    wblk(ff - sp + 1, ss, jj).gyo = Tmp(gg)
                     sy = sy + Tmp(gg)
                     gg = gg + 1
                 Next

@@ -93,6 +93,30 @@ Public Class BracketTests
     End Sub
 
     <Fact>
+    Public Sub B1_2ページ目の両やぐらをペア数2から1にして再描画すると行数は6と6()
+        Dim f2 As Form2
+        組合せ作成(8)
+        画面.CmdNewPage.PerformClick()
+        For Each ペア As String In {"2", "1"}
+            画面.Cmd基本.PerformClick()
+            f2 = Global.TnmtPro.exe.My.MyProject.Forms.Form2
+            If ペア = "2" Then
+                f2.TxtEntry.Text = 12
+                イベント(f2, "TxtEntry_Leave")
+                f2._Optype_3.Checked = True
+                操作(f2, "Optype_MouseUp", f2._Optype_3, New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
+            End If
+            f2.CmbPair.Text = ペア
+            f2.CmdOK.PerformClick()
+        Next
+        Assert.True(f2._OptNew_1.Checked)
+        Assert.Equal(CShort(12), wk(2).cnt)
+        Assert.Equal(CShort(6), blk(2, 1, 1).gyo)
+        Assert.Equal(CShort(6), blk(2, 1, 2).gyo)
+        Assert.Equal(20, 線数(Lin1, admin.lcnt(1), "L2", 2))
+    End Sub
+
+    <Fact>
     Public Sub B2_決勝枠の型_決定戦追加_枠追加()
         組合せ作成(100)
         ix = 3 : NowPage = wk(3).Page
