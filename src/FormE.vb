@@ -49,7 +49,7 @@ Friend Class FormE
             Text1.Focus()
             Return
         End If
-        If wk(ix).Tnmtype = "1" And CShort(Text1.Text) > wk(ix).Height Or wk(ix).Tnmtype <> "1" And CShort(Text1.Text) > wk(ix).Width Then
+        If wk(ix).Tnmtype = "1" And Text1.Text * 56.7! > wk(ix).Height Or wk(ix).Tnmtype <> "1" And Text1.Text * 56.7! > wk(ix).Width Then
             MsgBox("値が大きすぎるようです")
             Text1.Text = sStr
             Text1.Focus()

@@ -153,6 +153,10 @@ Public Class BracketTests
         Dim auto As Single = MSz(1).Δw
         画面.やぐら幅.PerformClick()
         Dim fe As FormE = Global.TnmtPro.exe.My.MyProject.Forms.FormE
+        応答()
+        fe.Text1.Text = "999"
+        fe.CmdOK.PerformClick()
+        Assert.Equal({"値が大きすぎるようです"}, 見た画面)
         fe.Text1.Text = "10"
         fe.CmdOK.PerformClick()
         Assert.Equal(567.0, MSz(1).Δw, 0)
