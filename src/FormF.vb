@@ -191,8 +191,8 @@ Friend Class FormF
             TxtX.Focus()
             Exit Sub
         End If
-        If TxtX.Text < 0 Or TxtX.Text > Form1.用紙.Width Then
-            MsgBox("0 以上" & CInt(Form1.用紙.Width + 0.5) & "より小さい数字を入れて下さい")
+        If TxtX.Text < 0 Or TxtX.Text > Paper.Width / 56.7! Then
+            MsgBox("0 以上" & CInt(Paper.Width / 56.7! + 0.5) & "より小さい数字を入れて下さい")
             TxtX.Focus()
             Exit Sub
         End If
@@ -203,8 +203,8 @@ Friend Class FormF
             Exit Sub
         End If
 
-        If TxtY.Text < 0 Or TxtY.Text > Form1.用紙.Height Then
-            MsgBox("0 以上" & CInt(Form1.用紙.Height + 0.5) & "より小さい数字を入れて下さい")
+        If TxtY.Text < 0 Or TxtY.Text > Paper.Height / 56.7! Then
+            MsgBox("0 以上" & CInt(Paper.Height / 56.7! + 0.5) & "より小さい数字を入れて下さい")
             TxtY.Focus()
             Exit Sub
         End If

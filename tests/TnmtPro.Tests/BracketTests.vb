@@ -296,6 +296,11 @@ Public Class BracketTests
         ff.RTextBox1.Text = "第1回大会"
         ff.TxtY.Text = "40"
         Dim k As Short = admin.Tcnt(6) + 1
+        応答()
+        ff.TxtX.Text = "300"
+        ff.CmdOK.PerformClick()
+        Assert.Equal({"0 以上210より小さい数字を入れて下さい"}, 見た画面)
+        ff.TxtX.Text = "20"
         ff.CmdOK.PerformClick()
         Assert.Equal(k, admin.Tcnt(6))
         Assert.Equal("第1回大会", Txt6(k).Text)
