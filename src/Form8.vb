@@ -1266,6 +1266,7 @@ Friend Class Form8
                 If IsNumeric(F(0)) And F(0) <= admin.wkcnt Then
                     t = F(0)
                     Tp.kind = "TD"
+                    Tp.VH = "H" : Tp.kinto = "3"    ' as Form4 makes every detail
                     Tp.Wx = t
                     Tp.Ft = F(1)
                     Tp.No = IIf(IsNumeric(F(2)), CShort(F(2)), 0)

@@ -818,12 +818,6 @@ Module Module16
     End Sub
 
     ''' <summary>
-    ''' Measures a record list: records end with "#%" and fields are split by "#$". The widest value
-    ''' of each field is kept in Szp. Field 3 goes to slot 3, field 7 to slot 4, field 8 to slots 1
-    ''' and 2, field 9 to slots 5 and 6, and field 10 to slot 10. Txt.Height and Txt.Width are then
-    ''' set from these maxima.
-    ''' </summary>
-    ''' <summary>
     ''' Txt9 with each result detail ("TD") written as lines "付加 名前 得点-得点 名前", one per bout,
     ''' in place of its stored "#%" / "#$" records, drawn from the left of its box.
     ''' </summary>
@@ -844,6 +838,12 @@ Module Module16
         Return t
     End Function
 
+    ''' <summary>
+    ''' Measures a record list: records end with "#%" and fields are split by "#$". The widest value
+    ''' of each field is kept in Szp. Field 3 goes to slot 3, field 7 to slot 4, field 8 to slots 1
+    ''' and 2, field 9 to slots 5 and 6, and field 10 to slot 10. Txt.Height and Txt.Width are then
+    ''' set from these maxima.
+    ''' </summary>
     Sub SyosaiSz(ByRef Txt As txdt, ByRef Szp() As szget, ByRef ix As Short, ByRef fnt As Font)
 
         On Error Resume Next
@@ -1077,7 +1077,8 @@ Module Module16
                 End If
 
                 Call 横一行出力(eg, nt, w, ZX, ZY, FNo, objtype, b1, fnt)
-                ZY = ZY + HeightZ * (1 + ΔH2)
+                ' A detail's lines are admin.Gyokan mm apart, as SyosaiSz sizes its box.
+                ZY = ZY + IIf(txt.kind = "TD", HeightZ + admin.Gyokan * 56.7F, HeightZ * (1 + ΔH2))
             Else
                 nt.Width = WidthZ
                 Call 縦一列出力(eg, nt, w, ZX, ZY, FNo, objtype, b1, fnt)

@@ -70,6 +70,15 @@ Public Class ResultTests
         Return s
     End Function
 
+    ''' <summary>
+    ''' The sheet's pixels inside text t and as far again below it.
+    ''' </summary>
+    Private Shared Function 絵(ByVal t As txdt) As String
+        Dim r As Single = admin.SRate / 100 / TwipsPerPixelX
+        Dim b As Bitmap = 本体().用紙.Image
+        Return String.Join(",", From x In Enumerable.Range(CInt(t.Left_X * r), CInt(t.Width * r)) From y In Enumerable.Range(CInt(t.Top * r), CInt(t.Height * r * 2)) Select b.GetPixel(x, y).ToArgb())
+    End Function
+
     Private Shared Function 空のフォルダ(ByVal 名前 As String) As String
         Dim d As String = IO.Path.Combine(IO.Path.GetTempPath(), 名前)
         If IO.Directory.Exists(d) Then IO.Directory.Delete(d, True)
@@ -135,6 +144,15 @@ Public Class ResultTests
         Assert.Equal(CShort(1), d.Pc)
         Assert.StartsWith("1#$1#$*#$#$2#$2#$#$#$甲0#$乙0#$一戦#$#%", d.Text)
         Assert.True(d.Width > 0 And d.Height > 0)
+        ' 得点詳細の行間 4.0 mm: the three bouts are drawn as rows that far apart, the last at the box's foot
+        本体().得点詳細の行間.PerformClick()
+        Dim f13 As Form13 = Global.TnmtPro.exe.My.MyProject.Forms.Form13
+        f13.CmbGyokan.SelectedItem = "4.0"
+        f13.Cmd更新.PerformClick()
+        d = Txt9(admin.Tcnt(9))
+        Dim 行 As Single = (d.Height - 2 * 4 * 56.7) / 3
+        Assert.False(描画あり(d.Left_X, d.Top + 行 + 30, d.Width, 4 * 56.7 - 60))
+        Assert.True(描画あり(d.Left_X, d.Top + d.Height - 行, d.Width, 行))
         Assert.Equal("*", 勝(1, 3))
         Assert.Equal("2", 勝(1, 4))
         Assert.Equal("1", 勝(1, 8))
@@ -176,6 +194,7 @@ Public Class ResultTests
         詳細.GridView1.Rows(0).Cells(3).Value = "5"
         詳細.CmdOK.PerformClick()
         Dim 内訳 As String = Txt9(admin.Tcnt(9)).Text
+        Dim 詳細の絵 As String = 絵(Txt9(admin.Tcnt(9)))
         Dim 入力 As String = 結果一覧()
 
         応答(d & "/結果") : 結果.全データエクスポート.PerformClick()
@@ -191,6 +210,8 @@ Public Class ResultTests
         Assert.Equal(入力, 結果一覧())
         Assert.Equal(CShort(1), admin.Tcnt(9))
         Assert.Equal(内訳, Txt9(1).Text)
+        ' drawn as Form4 made it, one row per bout
+        Assert.Equal(詳細の絵, 絵(Txt9(1)))
         Assert.Equal("*", 勝(1, 3))
 
         応答(d & "/一覧.csv") : 結果.一覧出力.PerformClick()
