@@ -786,6 +786,9 @@ Module Module17
                     pd.DefaultPageSettings.PaperSize = pa : Exit For
                 End If
             Next
+            ' Mono's printers list no custom size (RawKind 256), so custom paper gets its own, in
+            ' 1/100 inch with the short side as width.
+            If Prtd.Size = 256 And pd.DefaultPageSettings.PaperSize.RawKind <> 256 Then pd.DefaultPageSettings.PaperSize = New System.Drawing.Printing.PaperSize("Custom", Math.Min(Prtd.Width, Prtd.Height) / 14.4, Math.Max(Prtd.Width, Prtd.Height) / 14.4)
         End If
     End Sub
     Public Sub Printer_to_def(ByRef Prtd As prtdt, ByRef ppr As prtdt)

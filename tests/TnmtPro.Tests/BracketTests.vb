@@ -205,6 +205,17 @@ Public Class BracketTests
         Assert.Equal(CShort(256), Paper.Size)
         Assert.Equal(22680.0, Paper.Width, 0)
         Assert.Equal(17010.0, Paper.Height, 0)
+        ' printed on paper of 300 x 400 mm (1/100 inch) turned to landscape
+        Dim f5 As Form5 = Global.TnmtPro.exe.My.MyProject.Forms.Form5
+        Dim 頁 As Printing.PageSettings = Nothing
+        Dim h As Printing.PrintPageEventHandler = Sub(s, e) 頁 = e.PageSettings
+        画面.印刷.PerformClick()
+        f5.Opt現頁.Checked = True
+        AddHandler pd.PrintPage, h
+        f5.Cmd印刷.PerformClick()
+        RemoveHandler pd.PrintPage, h
+        Assert.Equal({1181, 1575}, {頁.PaperSize.Width, 頁.PaperSize.Height})
+        Assert.True(頁.Landscape)
     End Sub
 
     <Fact>
