@@ -210,7 +210,8 @@ Partial Friend Class FormD
         On Error Resume Next
         Label3.Enabled = sw
         項目隙間.Enabled = sw
-        項目隙間.BackColor = System.Drawing.ColorTranslator.FromOle(IIf(sw, -2147483643, -2147483633))
+        ' Mono's FromOle reads the system colours &H80000005 / &H8000000F as plain BGR, near black.
+        項目隙間.BackColor = IIf(sw, SystemColors.Window, SystemColors.Control)
         Label5.Enabled = sw
     End Sub
 

@@ -224,6 +224,7 @@ Public Class BracketTests
         Dim it As ToolStripItem = 画面.フォント.DropDownItems.Cast(Of ToolStripItem).First(Function(x) CShort(x.Tag) = 1)
         it.PerformClick()
         Dim fd As FormD = Global.TnmtPro.exe.My.MyProject.Forms.FormD
+        Assert.Equal(SystemColors.Window, fd.項目隙間.BackColor)
         fd._Check2_2.Checked = True
         fd.文字間隔.Text = "50"
         fd.CmdOK.PerformClick()
