@@ -289,18 +289,11 @@ EndSub:
         If ans = MsgBoxResult.No Then
             Exit Sub
         End If
-        ' Counts by the original item count. When an item is removed, iz goes back one so the item
-        ' that slid into its place is tested next. For example, with A (selected), B, C
-        ' (selected): A is removed at 0, B is kept at 0, then C is removed at 1.
+        ' The selected places are taken first and removed from the last: Mono's ListBox does not
+        ' shift its selection when an item is removed.
         For ix = 1 To 3
-            iz = 0
-            Selnum = List1(ix).Items.Count
-            For kz = 1 To Selnum
-                If List1(ix).GetSelected(iz) Then
-                    List1(ix).Items.RemoveAt(iz)
-                    iz = iz - 1
-                End If
-                iz = iz + 1
+            For Each kz In List1(ix).SelectedIndices.Cast(Of Integer).OrderByDescending(Function(i) i).ToArray()
+                List1(ix).Items.RemoveAt(kz)
             Next
         Next
     End Sub

@@ -339,6 +339,9 @@ Public Class BracketTests
         fl.昇順ソート.PerformClick()
         fl.貼付.PerformClick()
         Assert.Equal({"a", "b", "c", "d"}, fl._List1_1.Items.Cast(Of Object).Select(Function(o) o.ToString()).ToArray())
+        fl._List1_1.SetSelected(1, True) : fl._List1_1.SetSelected(2, True)
+        応答("Yes") : fl.CmdDel.PerformClick()
+        Assert.Equal({"a", "d"}, fl._List1_1.Items.Cast(Of Object).Select(Function(o) o.ToString()).ToArray())
         fl.Close()
 
         画面.試合番号設定.PerformClick()
