@@ -177,6 +177,10 @@ Public Class BracketTests
         Dim auto As Single = MSz(1).Δw
         画面.やぐら幅.PerformClick()
         Dim fe As FormE = Global.TnmtPro.exe.My.MyProject.Forms.FormE
+        応答()
+        fe.Text1.Text = "999"
+        fe.CmdOK.PerformClick()
+        Assert.Equal({"値が大きすぎるようです"}, 見た画面)
         fe.Text1.Text = "10"
         fe.CmdOK.PerformClick()
         Assert.Equal(567.0, MSz(1).Δw, 0)
@@ -225,6 +229,17 @@ Public Class BracketTests
         Assert.Equal(CShort(256), Paper.Size)
         Assert.Equal(22680.0, Paper.Width, 0)
         Assert.Equal(17010.0, Paper.Height, 0)
+        ' printed on paper of 300 x 400 mm (1/100 inch) turned to landscape
+        Dim f5 As Form5 = Global.TnmtPro.exe.My.MyProject.Forms.Form5
+        Dim 頁 As Printing.PageSettings = Nothing
+        Dim h As Printing.PrintPageEventHandler = Sub(s, e) 頁 = e.PageSettings
+        画面.印刷.PerformClick()
+        f5.Opt現頁.Checked = True
+        AddHandler pd.PrintPage, h
+        f5.Cmd印刷.PerformClick()
+        RemoveHandler pd.PrintPage, h
+        Assert.Equal({1181, 1575}, {頁.PaperSize.Width, 頁.PaperSize.Height})
+        Assert.True(頁.Landscape)
     End Sub
 
     <Fact>
@@ -236,6 +251,7 @@ Public Class BracketTests
         it.PerformClick()
         Dim fd As FormD = Global.TnmtPro.exe.My.MyProject.Forms.FormD
         Assert.Equal("第1枠の名前欄フォント・文字間隔", fd.Text)
+        Assert.Equal(SystemColors.Window, fd.項目隙間.BackColor)
         fd._Check2_2.Checked = True
         fd.文字間隔.Text = "50"
         fd.CmdOK.PerformClick()
@@ -319,6 +335,11 @@ Public Class BracketTests
         ff.RTextBox1.Text = "第1回大会"
         ff.TxtY.Text = "40"
         Dim k As Short = admin.Tcnt(6) + 1
+        応答()
+        ff.TxtX.Text = "300"
+        ff.CmdOK.PerformClick()
+        Assert.Equal({"0 以上210より小さい数字を入れて下さい"}, 見た画面)
+        ff.TxtX.Text = "20"
         ff.CmdOK.PerformClick()
         Assert.Equal(k, admin.Tcnt(6))
         Assert.Equal("第1回大会", Txt6(k).Text)
@@ -345,6 +366,9 @@ Public Class BracketTests
         fl.昇順ソート.PerformClick()
         fl.貼付.PerformClick()
         Assert.Equal({"a", "b", "c", "d"}, fl._List1_1.Items.Cast(Of Object).Select(Function(o) o.ToString()).ToArray())
+        fl._List1_1.SetSelected(1, True) : fl._List1_1.SetSelected(2, True)
+        応答("Yes") : fl.CmdDel.PerformClick()
+        Assert.Equal({"a", "d"}, fl._List1_1.Items.Cast(Of Object).Select(Function(o) o.ToString()).ToArray())
         fl.Close()
 
         画面.試合番号設定.PerformClick()
