@@ -289,11 +289,11 @@ EndSub:
         If ans = MsgBoxResult.No Then
             Exit Sub
         End If
-        ' The selected places are taken first and removed from the last: Mono's ListBox does not
-        ' shift its selection when an item is removed.
+        ' Removed from the last item up: Mono's ListBox does not shift its selection when an item
+        ' is removed, so only the places below the removed one can still be read.
         For ix = 1 To 3
-            For Each kz In List1(ix).SelectedIndices.Cast(Of Integer).OrderByDescending(Function(i) i).ToArray()
-                List1(ix).Items.RemoveAt(kz)
+            For kz = List1(ix).Items.Count - 1 To 0 Step -1
+                If List1(ix).GetSelected(kz) Then List1(ix).Items.RemoveAt(kz)
             Next
         Next
     End Sub
