@@ -1198,7 +1198,7 @@ Friend Class Form8
             For cx = 1 To admin.wkcnt
                 For fx = 1 To wk(cx).MaxFt
                     ' Only rounds that received rows are redrawn.
-                    If rtPx(cx, fx) Then Call 得点罫線更新(cx, fx)
+                    If rtPx(cx, fx) Then Call 得点罫線更新(cx, fx) : Call 勝ち上りチーム名作成(cx, fx)
                 Next fx
             Next cx
         End If
@@ -1537,7 +1537,7 @@ Friend Class Form8
                                 End If
                                 If .Rows(r).Cells(8).Value = "ｷ" Then _
                                     .Rows(r).Cells(3).Value = "*"
-                                .CurrentCell = Nothing
+                                .BeginInvoke(New MethodInvoker(AddressOf カレントセル解除))
                             Else
                                 If IsNumeric(.Rows(r).Cells(4).Value) And IsNumeric(.Rows(r).Cells(8).Value) Then
                                     ' Equal scores leave both win cells empty, and the win then
@@ -1627,7 +1627,7 @@ Friend Class Form8
                                         .Rows(r).Cells(Px - 1).Value = "*"
                                     End If
                                 End If
-                                .CurrentCell = Nothing
+                                .BeginInvoke(New MethodInvoker(AddressOf カレントセル解除))
                             End If
                         End If
                     End If
@@ -1635,6 +1635,11 @@ Friend Class Form8
             End If
         End With
         Status = 1
+    End Sub
+    ' Mono's grid fails in EndEdit when CellValueChanged clears the current cell while the edit
+    ' ends, so CellValueChanged clears it through this once the edit has ended.
+    Private Sub カレントセル解除()
+        GridView1.CurrentCell = Nothing
     End Sub
     ''' <summary>
     ''' Runs only after a mouse press on a win cell. In the two-player layout the clicked side gets

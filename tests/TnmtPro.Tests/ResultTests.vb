@@ -70,6 +70,13 @@ Public Class ResultTests
         Return s
     End Function
 
+    ''' <summary>
+    ''' The advancing names shown on the sheet, in order.
+    ''' </summary>
+    Private Shared Function 勝ち上り() As String
+        Return String.Join(",", Txt4.Skip(1).Where(Function(t) t.Visible = "0").Select(Function(t) t.Text))
+    End Function
+
     Private Shared Function 空のフォルダ(ByVal 名前 As String) As String
         Dim d As String = IO.Path.Combine(IO.Path.GetTempPath(), 名前)
         If IO.Directory.Exists(d) Then IO.Directory.Delete(d, True)
@@ -82,7 +89,15 @@ Public Class ResultTests
         Dim f As Form1 = 結果入力(True)
         If Not f.棄権者の字消.Checked Then f.棄権者の字消.PerformClick()
         得点(1, "3", "1")
-        得点(2, "ｷ", "")
+        ' the withdrawal typed into the cell, whose edit a move to another cell ends
+        With 結果.GridView1
+            .CurrentCell = .Rows(2).Cells(4)
+            .BeginEdit(True)
+            .EditingControl.Text = "ｷ"
+            .CurrentCell = .Rows(1).Cells(4)
+            Application.DoEvents()
+            Assert.Null(.CurrentCell)
+        End With
         結果.CmdOK.PerformClick()
         Assert.Equal("1:1*3 1:21 1:3ｷ 1:4* ", 結果一覧())
         Assert.Equal("1", Lin1(Lx(1, 2, 1, 1)).VicterL)
@@ -160,6 +175,7 @@ Public Class ResultTests
         Assert.Empty(見た画面)
         Assert.Equal("1:1*3 1:21 1:30 1:4*2 ", 結果一覧())
         Assert.Equal("*", 勝(2, 9))
+        Assert.Equal("選手1,選手4", 勝ち上り())
         結果.結果を共有する.PerformClick()
         結果.Close()
     End Sub
@@ -189,6 +205,7 @@ Public Class ResultTests
         応答(d & "/結果.csv") : 結果.全データインポート.PerformClick()
         Assert.Equal({"OpenFileDialog"}, 見た画面)
         Assert.Equal(入力, 結果一覧())
+        Assert.Equal("選手1,選手4", 勝ち上り())
         Assert.Equal(CShort(1), admin.Tcnt(9))
         Assert.Equal(内訳, Txt9(1).Text)
         Assert.Equal("*", 勝(1, 3))
