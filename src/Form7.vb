@@ -171,6 +171,9 @@ Partial Friend Class Form7
             End If
             If .RowCount > 1 Then
                 .Rows(0).Visible = False
+                ' Mono leaves the current cell on the hidden row 0, where the first key typed goes. Not on
+                ' an empty list's new row: Mono takes it as a row being added, which breaks 並1 and 並2.
+                If .RowCount > 2 Then .CurrentCell = .Rows(1).Cells(1)
             End If
 
         End With
@@ -1236,10 +1239,11 @@ Partial Friend Class Form7
             ' Rows removed above ClickRow shift the target up by the number moved. For example,
             ' moving rows 2 and 3 below row 6 inserts at 6 + 1 - 2 = 5. The flag set next stops
             ' SelectionChanged from discarding SelRows while the rows are removed.
-            r = ClickRow + 1 - IIf(.SelectedRows(0).Index < ClickRow, SelRows.Length, 0)
+            ' Mono's right click on the target row header selects that row, so SelRows is moved.
+            r = ClickRow + 1 - IIf(SelRows(0).Index < ClickRow, SelRows.Length, 0)
             強制解除中 = True
             Dim d As DataGridViewRow
-            For Each d In .SelectedRows
+            For Each d In SelRows
                 .Rows.Remove(d)
             Next
 
@@ -1265,10 +1269,10 @@ Partial Friend Class Form7
         With NameGrid
             ' Same shift as the move below, without the +1. For example, rows 2 and 3 moved above
             ' row 6 land at index 4, which is where row 6 sits after the removal.
-            r = ClickRow - IIf(.SelectedRows(0).Index < ClickRow, SelRows.Length, 0)
+            r = ClickRow - IIf(SelRows(0).Index < ClickRow, SelRows.Length, 0)
             強制解除中 = True
             Dim d As DataGridViewRow
-            For Each d In .SelectedRows
+            For Each d In SelRows
                 .Rows.Remove(d)
             Next
             強制解除中 = False
@@ -1827,6 +1831,7 @@ ErrProc:
             UndoNo = 8
             For i = 1 To UndoNo - 1
                 Undoix(i) = Undoix(i + 1)
+                UndoTitle(i) = UndoTitle(i + 1)
 
             Next
         End If

@@ -283,6 +283,8 @@ Fin:
         ' A plain Enter has already put a line break in the box. It is taken off the end again and
         ' focus moves on, so Enter works as "next field".
         If code = 13 Then '改行
+            ' Mono raises TextChanged again for the text set below, so the Enter is taken once.
+            code = 0
             Text1(Index).Text = Replace(Text1(Index).Text, vbCrLf, vbLf)
             If Strings.Right(Text1(Index).Text, 1) = vbLf Then
                 Text1(Index).Text = Strings.Left(Text1(Index).Text, Len(Text1(Index).Text) - 1)

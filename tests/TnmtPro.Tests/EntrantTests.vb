@@ -48,6 +48,22 @@ Public Class EntrantTests
         イベント(F7, If(離す, "NameGrid_CellMouseUp", "NameGrid_CellMouseDown"), e)
     End Sub
 
+    ''' <summary>
+    ''' Row 元 selected and moved through the row menu: 行の移動, a right click on row 先's header
+    ''' (which under Mono selects that row alone), then 挿入.
+    ''' </summary>
+    Private Shared Sub 行を移す(ByVal 元 As Integer, ByVal 先 As Integer, ByVal 挿入 As ToolStripMenuItem)
+        F7.NameGrid.ClearSelection()
+        F7.NameGrid.Rows(元).Selected = True
+        クリック(元, -1, MouseButtons.Left)
+        クリック(元, -1, MouseButtons.Right, False)
+        F7.行の移動.PerformClick()
+        F7.NameGrid.Rows(先).Selected = True
+        F7.NameGrid.Rows(元).Selected = False
+        クリック(先, -1, MouseButtons.Right, False)
+        挿入.PerformClick()
+    End Sub
+
     <Fact>
     Public Sub P1_入力して元に戻すとやり直し_全削除()
         新規()
@@ -65,6 +81,13 @@ Public Class EntrantTests
         f.CmdUndo.PerformClick()
         Assert.Equal("山田太郎,佐藤", 列(2))
         f.Close()
+        ' reopened, the first key typed goes into the first row shown
+        本体().Cmd選手.PerformClick()
+        F7.NameGrid.BeginEdit(True)
+        F7.NameGrid.EditingControl.Text = "9"
+        F7.NameGrid.EndEdit()
+        Assert.Equal("9,2", 列(1))
+        F7.Close()
     End Sub
 
     <Fact>
@@ -123,13 +146,7 @@ Public Class EntrantTests
         新規()
         Dim f As Form7 = 一覧({"a", "b", "c", "d"})
         ' select row 1, move it below row 3
-        f.NameGrid.ClearSelection()
-        f.NameGrid.Rows(1).Selected = True
-        クリック(1, -1, MouseButtons.Left)
-        クリック(1, -1, MouseButtons.Right, False)
-        f.行の移動.PerformClick()
-        クリック(3, -1, MouseButtons.Right, False)
-        f.この行の下に挿入.PerformClick()
+        行を移す(1, 3, f.この行の下に挿入)
         Assert.Equal("b,c,a,d", 列(2))
         ' a blank row above row 2, then delete row 4
         f.NameGrid.ClearSelection()
@@ -144,6 +161,9 @@ Public Class EntrantTests
         Assert.Equal("b,,c,d", 列(2))
         f.CmdUndo.PerformClick()
         Assert.Equal("b,,c,a,d", 列(2))
+        ' row 5 above row 1
+        行を移す(5, 1, f.この行の上に挿入)
+        Assert.Equal("d,b,,c,a", 列(2))
         f.行編集.Close()
         f.Close()
     End Sub
@@ -280,13 +300,19 @@ Public Class EntrantTests
         Assert.Equal("a,b", 列(2))
         Assert.True(名前描画(1))
         Assert.False(名前描画(2))
+        ' eight list steps fill the undo list, which then drops its oldest steps
+        For i As Integer = 1 To 8
+            f.GridSave("試験")
+        Next
         f.CmdDownAll.PerformClick()
         Assert.Equal("c,a,b,d", String.Join(",", {名前(1), 名前(2), 名前(3), 名前(4)}))
         Assert.Equal("(A)", Txt1(tx(3, 2, 1)).Text)
         Assert.Equal("他", Txt1(tx(4, 2, 1)).Text)
         Assert.Equal("甲" & vbLf & "乙", reg(Txt1(tx(1, 2, 1)).regp).Name)
         Assert.True(名前描画(2))
-        ' the list's undo takes the bracket back too
+        ' the list's undo takes the bracket back too, also one list step later
+        f.GridSave("試験")
+        f.CmdUndo.PerformClick()
         f.CmdUndo.PerformClick()
         Assert.Equal("", 名前(2))
         Assert.Equal("a,b", 列(2))
@@ -345,6 +371,10 @@ Public Class EntrantTests
         NowStatus = "BON"
         イベント(本体(), "用紙_DoubleClick")
         Dim fc As FormC = Global.TnmtPro.exe.My.MyProject.Forms.FormC
+        Assert.Equal("4|名14||", C文字(fc))
+        ' Enter in the empty その他 box leaves it empty
+        イベント(fc, "Text1_KeyDown", New KeyEventArgs(Keys.Return))
+        fc._Text1_4.Text = vbLf
         Assert.Equal("4|名14||", C文字(fc))
         fc._Text1_2.Text = "変更"
         fc.CmdCancel.PerformClick()
