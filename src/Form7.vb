@@ -171,9 +171,8 @@ Partial Friend Class Form7
             End If
             If .RowCount > 1 Then
                 .Rows(0).Visible = False
-                ' Mono leaves the current cell on the hidden row 0, where the first key typed goes. Not on
-                ' an empty list's new row: Mono takes it as a row being added, which breaks 並1 and 並2.
-                If .RowCount > 2 Then .CurrentCell = .Rows(1).Cells(1)
+                ' Mono leaves the current cell on the hidden row 0, where the first key typed goes.
+                .CurrentCell = .Rows(1).Cells(1)
             End If
 
         End With
@@ -826,7 +825,9 @@ Partial Friend Class Form7
 
             Ncol = .ColumnCount
             ' A temporary last column holds the sort key and is removed after sorting. Ncol is its
-            ' index.
+            ' index. Mono gives no cell of a new column to the row being added at the current cell,
+            ' and its Sort then fails: the current cell is left first.
+            .CurrentCell = Nothing
             .ColumnCount = .ColumnCount + 1
             KeyC = 0
             For r = 1 To c

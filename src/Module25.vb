@@ -60,7 +60,9 @@ Module Module25
             Dim NCol As Short
             With NameGrid
                 ' A temporary column holds the position or sort key for each row. Only the SFlg =
-                ' 0 path removes it.
+                ' 0 path removes it. Mono gives no cell of a new column to the row being added at
+                ' the current cell, and its Sort then fails: the current cell is left first.
+                .CurrentCell = Nothing
                 .ColumnCount = .ColumnCount + 1
                 NCol = .ColumnCount - 1
                 ' Row 0 gets the lowest key so it stays first: Mono sorts an empty key last.
