@@ -1212,7 +1212,8 @@ Partial Friend Class Form7
         On Error Resume Next
         With NameGrid
             Dim d As DataGridViewRow
-            For Each d In .SelectedRows
+            ' Mono's right click on a row header selects that row alone, so SelRows is deleted.
+            For Each d In SelRows
                 .Rows.RemoveAt(d.Index)
             Next
         End With

@@ -148,17 +148,19 @@ Public Class EntrantTests
         ' select row 1, move it below row 3
         行を移す(1, 3, f.この行の下に挿入)
         Assert.Equal("b,c,a,d", 列(2))
-        ' a blank row above row 2, then delete row 4
+        ' a blank row above row 2, then delete rows 3 and 4 (Mono's right click leaves row 4 alone selected)
         f.NameGrid.ClearSelection()
         クリック(2, -1, MouseButtons.Right, False)
         f.行の上に空白行挿入.PerformClick()
         Assert.Equal("b,,c,a,d", 列(2))
         f.NameGrid.ClearSelection()
+        f.NameGrid.Rows(3).Selected = True
         f.NameGrid.Rows(4).Selected = True
         クリック(4, -1, MouseButtons.Left)
+        f.NameGrid.Rows(3).Selected = False
         クリック(4, -1, MouseButtons.Right, False)
         f.行の削除.PerformClick()
-        Assert.Equal("b,,c,d", 列(2))
+        Assert.Equal("b,,d", 列(2))
         f.CmdUndo.PerformClick()
         Assert.Equal("b,,c,a,d", 列(2))
         ' row 5 above row 1
