@@ -194,6 +194,7 @@ Partial Friend Class Form7
         空白行追加()
 
         NameGrid.Rows(0).Visible = False
+        NameGrid.CurrentCell = NameGrid.Rows(1).Cells(1)    ' Mono leaves it on the hidden row 0
         ID_Renum()
         NoFlg = False
 
@@ -688,6 +689,7 @@ Partial Friend Class Form7
             Next
 
             .Rows(0).Visible = False
+            .CurrentCell = .Rows(1).Cells(1)    ' Mono leaves it on the hidden row 0
         End With
 
         MoveRow = UndoMoveRow(Fix)
@@ -758,6 +760,7 @@ Partial Friend Class Form7
             Next
 
             .Rows(0).Visible = False
+            .CurrentCell = .Rows(1).Cells(1)    ' Mono leaves it on the hidden row 0
         End With
 
 

@@ -80,13 +80,14 @@ Public Class EntrantTests
         Assert.Equal(2, f.NameGrid.RowCount)
         f.CmdUndo.PerformClick()
         Assert.Equal("山田太郎,佐藤", 列(2))
-        f.Close()
-        ' reopened, the first key typed goes into the first row shown
-        本体().Cmd選手.PerformClick()
-        F7.NameGrid.BeginEdit(True)
-        F7.NameGrid.EditingControl.Text = "9"
-        F7.NameGrid.EndEdit()
-        Assert.Equal("9,2", 列(1))
+        ' after an undo, and in the reopened list, the first key typed goes into the first row shown
+        For Each k As String In {"9", "8"}
+            If k = "8" Then f.Close() : 本体().Cmd選手.PerformClick()
+            F7.NameGrid.BeginEdit(True)
+            F7.NameGrid.EditingControl.Text = k
+            F7.NameGrid.EndEdit()
+            Assert.Equal(k & ",2", 列(1))
+        Next
         F7.Close()
     End Sub
 
