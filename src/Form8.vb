@@ -450,7 +450,7 @@ Friend Class Form8
                         If WkStr <> "" Then
                             If PNo(l(0)) = "" Then
                                 PNo(l(0)) = WkStr
-                                If MaxP <= UBound(Split(WkStr, ",")) Then MaxP = UBound(Split(WkStr, ",")) + 1
+                                MaxP = Math.Max(MaxP, UBound(Split(WkStr, ",")) + 1)
                             End If
                         End If
                     End If
@@ -476,7 +476,7 @@ Friend Class Form8
                         Next i
                         If WkStr <> "" Then
                             PNo(l(0)) = WkStr
-                            If MaxP <= UBound(Split(WkStr, ",")) Then MaxP = UBound(Split(WkStr, ",")) + 1
+                            MaxP = Math.Max(MaxP, UBound(Split(WkStr, ",")) + 1)
                         End If
                     End If
                 End If

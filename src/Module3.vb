@@ -2,19 +2,8 @@ Imports TnmtPro.exe.Module1
 Imports TnmtPro.exe.ModuleA
 Imports TnmtPro.exe.Module19
 Imports TnmtPro.exe.Module22
-Imports System.Runtime.InteropServices
 
 Module Module3
-
-    ''' <summary>
-    ''' The empty body never runs; calls would go to the GetMem4 export of msvbvm60, which does not
-    ''' exist off Windows. It is no longer called: blkGet and wEt2Et test the array Is Nothing
-    ''' instead.
-    ''' </summary>
-    <DllImport("msvbvm60", EntryPoint:="GetMem4", CharSet:=CharSet.Ansi, ExactSpelling:=True, SetLastError:=True)>
-    Private Sub GetMem4(ByRef Addr As etdt(), ByRef RetVal As Integer)
-        ' VBの関数ではありません
-    End Sub
 
     ''' <summary>
     ''' Filled by blkGet and read by wblk2blk. The locals named wblk in add_blk, Redim_blk and
@@ -663,11 +652,8 @@ Module Module3
         Dim wEtx() As etdt
 
         On Error Resume Next
-        Dim iCount As Integer
-        ' iCount is 0 when wEt holds no array yet, so it is sized to one unused slot before UBound
-        ' is read.
-        iCount = IIf(wEt Is Nothing, 0, 1)
-        If iCount = 0 Then
+        ' wEt holding no array yet is sized to one unused slot before UBound is read.
+        If wEt Is Nothing Then
             ReDim wEt(0)
         End If
         yCnt = UBound(wEt)
@@ -753,10 +739,8 @@ Module Module3
         End If
         oldEt = CommonUtil.ObjCopy(et)
         Erase et
-        Dim iCount As Integer
-        iCount = IIf(oldEt Is Nothing, 0, 1)
         etCnt = 0
-        If iCount <> 0 Then
+        If oldEt IsNot Nothing Then
             etCnt = UBound(oldEt)
         End If
         wEtUB = 0
