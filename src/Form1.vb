@@ -179,9 +179,10 @@ Friend Class Form1
     End Sub
 
     ''' <summary>
-    ''' Brings the window in line with the document after it was replaced (new, open, undo).
+    ''' Brings the window in line with the document after it was replaced (new, open, undo); the
+    ''' buttons stay as they are when ボタン is False (undo from a window that locks them).
     ''' </summary>
-    Private Sub 画面更新()
+    Private Sub 画面更新(Optional ByVal ボタン As Boolean = True)
         On Error Resume Next
         Dim i As Short
         Call 用紙と余白設定()
@@ -190,7 +191,7 @@ Friend Class Form1
         Next i
         Call CmbPageListSet(admin.Allpage, NowPage)
         Call CmbMoveEnabledSet(NowPage)
-        Call CommandButton_Enabled_Set()
+        If ボタン Then Call CommandButton_Enabled_Set()
         Call Form_Change_by_Waku()
         Me.Text = "トーナメント - " & IIf(Sv.Fdir(1) = "", "(新規)", FileNameGet(Sv.Fdir(1)))
         Call Screen_Preview(0)
@@ -419,14 +420,9 @@ Friend Class Form1
         Call All_Index_Make()
         ix = Math.Min(wix, admin.wkcnt) : NowPage = Math.Min(wpg, admin.Allpage)
         Call 表示枠設定(ix)
-        If flag Then Call 履歴ボタン設定()
         ToolTip1.SetToolTip(CmdUndo, tmpCaption(tmpNo) & "をやり直す")
         ToolTip1.SetToolTip(CmdRedo, tmpCaption(tmpNo + 1) & "に戻す")
-        Call 用紙と余白設定()
-        Call CmbPageListSet(admin.Allpage, NowPage)
-        Call CmbMoveEnabledSet(NowPage)
-        CmdPageDelete.Enabled = (admin.Allpage > 1)
-        Call Screen_Preview(0)
+        Call 画面更新(flag)
     End Sub
 
     Private Sub 履歴ボタン設定()
@@ -530,6 +526,10 @@ Friend Class Form1
     Public Sub ファイル保存(ByVal FName As String)
         On Error Resume Next
         OutStream = New FileStream(FName, FileMode.Create)
+        If Err.Number <> 0 Then
+            MsgBox(Err.Description & "　保存できませんでした")
+            Exit Sub
+        End If
         Call FileSave(0, False)
         OutStream.Close()
         Sv.Fdir(1) = FName
@@ -858,6 +858,7 @@ Friend Class Form1
         Call wakucnt(ix, sp, ep, wk(ix).kind)
         For i = sp To ep
             wk(i).kekka = kekka
+            If 勝ち上りチーム表示.Checked Then Call 勝ち上りチーム名作成(i, 0)
         Next i
         Call 勝ち上りチーム名表示切替("勝ち上りチーム表示")
     End Sub

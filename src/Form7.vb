@@ -136,6 +136,7 @@ Partial Friend Class Form7
         GrdTxt = Nothing
         With NameGrid
             ReDim GrdTxt(.RowCount - 1, .ColumnCount - 1)
+            Grid.rows = .RowCount : Grid.cols = .ColumnCount
             For r = 0 To .RowCount - 1
                 For c = 0 To .ColumnCount - 1
                     GrdTxt(r, c).Txt = .Rows(r).Cells(c).Value
@@ -2163,8 +2164,12 @@ ErrProc:
     Private Sub Form7_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         On Error Resume Next
 
-        ' Saves the list for Tmp_GridRecover on the next open.
+        ' Saves the list for Tmp_GridRecover on the next open, and into the current undo snapshot
+        ' so that the main window's undo and redo keep it.
         Tmp_GridSave()
+        OutStream = New FileStream(TmpUndo(tmpix(tmpNo)), FileMode.Create)
+        FileSave(0, True)
+        OutStream.Close()
         UnActive()
         For i = 1 To 6
             ' Column widths are read from the hidden row 0's cells.

@@ -223,7 +223,7 @@ Module Module17
             Grid = DirectCast(formatter.Deserialize(InStream), gdt)
             ReDim GrdTxt(Grid.rows - 1, Grid.cols - 1)
             For X = 0 To UBound(GrdTxt, 1) - 1
-                For Cnt = 0 To UBound(GrdTxt, 2) - 1
+                For Cnt = 0 To UBound(GrdTxt, 2)
                     GrdTxt(X, Cnt) = DirectCast(formatter.Deserialize(InStream), gtxtdt)
                 Next
             Next
@@ -493,7 +493,7 @@ Module Module17
         If tmpFlg Then
             formatter.Serialize(OutStream, Grid)
             For X = 0 To UBound(GrdTxt, 1) - 1
-                For i = 0 To UBound(GrdTxt, 2) - 1
+                For i = 0 To UBound(GrdTxt, 2)
                     formatter.Serialize(OutStream, GrdTxt(X, i))
                 Next
             Next

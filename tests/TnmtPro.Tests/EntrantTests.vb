@@ -88,6 +88,14 @@ Public Class EntrantTests
             F7.NameGrid.EndEdit()
             Assert.Equal(k & ",2", 列(1))
         Next
+        ' the main window's undo keeps the list as it was closed, every column of it
+        F7.NameGrid.Rows(2).Cells(6).Value = "甲"
+        F7.Close()
+        本体().試合番号を表示.PerformClick()
+        本体().CmdUndo.PerformClick()
+        本体().Cmd選手.PerformClick()
+        Assert.Equal("8,2", 列(1))
+        Assert.Equal(",甲", 列(6))
         F7.Close()
     End Sub
 

@@ -63,6 +63,17 @@ Public Class MainWindowTests
         Assert.Equal(path, Sv.Fdir(1))
         Assert.Equal("山田", Txt1(tx(2, 1, 1)).Text)
         Assert.Contains("M3試験", 画面.Text)
+        ' a save that is not written (its folder is gone): a message, and the edit stays unsaved
+        Dim 消える As String = IO.Path.Combine(IO.Path.GetTempPath(), "M3消える")
+        IO.Directory.CreateDirectory(消える)
+        IO.File.Copy(path, 消える & "/M3移動.tor", True)
+        画面.ファイル読込(消える & "/M3移動.tor")
+        IO.Directory.Delete(消える, True)
+        画面.試合番号を表示.PerformClick()
+        応答()
+        画面.上書き保存.PerformClick()
+        Assert.Contains("保存できませんでした", 見た画面(0))
+        Assert.True(編集済み)
     End Sub
 
     <Fact>
@@ -75,6 +86,14 @@ Public Class MainWindowTests
         画面.CmdRedo.PerformClick()
         Assert.Equal(CShort(4), wk(1).cnt)
         Assert.False(画面.CmdRedo.Enabled)
+        ' the snapshot's zoom and display switches come back with their menu checks
+        画面.Rate(Array.IndexOf(Rates, CShort(50))).PerformClick()
+        画面.棄権者の字消.PerformClick()
+        Dim 字消 As Boolean = 画面.棄権者の字消.Checked
+        画面.CmdUndo.PerformClick()
+        Assert.Equal(Not 字消, 画面.棄権者の字消.Checked)
+        Assert.True(画面.Rate(Array.IndexOf(Rates, CShort(100))).Checked)
+        Assert.False(画面.Rate(Array.IndexOf(Rates, CShort(50))).Checked)
     End Sub
 
     <Fact>
@@ -156,14 +175,18 @@ Public Class MainWindowTests
 
     <Fact>
     Public Sub M10_勝ち上りチーム表示の切替が枠の表示フラグになる()
-        組合せ作成(4)
-        wk(1).kekka = -1
-        画面.Form_Change_by_Waku()
+        ResultTests.結果入力()
         Assert.True(画面.勝ち上りチーム表示.Checked)
         画面.勝ち上りチーム表示.PerformClick()
         Assert.Equal(CShort(10111), wk(1).kekka)
+        ' results entered while it is off build no advancing names; turned on, it builds them
+        ResultTests.得点(1, "3", "1")
+        ResultTests.結果.CmdOK.PerformClick()
+        ResultTests.結果.Close()
+        Assert.Equal("", ResultTests.勝ち上り())
         画面.勝ち上りチーム表示.PerformClick()
         Assert.Equal(CShort(-1), wk(1).kekka)
+        Assert.Equal("選手1", ResultTests.勝ち上り())
     End Sub
 
     <Fact>

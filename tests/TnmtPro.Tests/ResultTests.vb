@@ -8,7 +8,7 @@ Imports Xunit
 ''' </summary>
 Public Class ResultTests
 
-    Private Shared ReadOnly Property 結果() As Form8
+    Friend Shared ReadOnly Property 結果() As Form8
         Get
             Return Global.TnmtPro.exe.My.MyProject.Forms.Form8
         End Get
@@ -24,7 +24,7 @@ Public Class ResultTests
     ''' A bracket of 4 named 選手1..選手4, named as Form7's シード設定 does (font, then coordinates),
     ''' with Form8 opened on frame 1 by Cmd結果.
     ''' </summary>
-    Private Shared Function 結果入力(Optional ByVal 決定戦 As Boolean = False, Optional ByVal 保存先 As String = "") As Form1
+    Friend Shared Function 結果入力(Optional ByVal 決定戦 As Boolean = False, Optional ByVal 保存先 As String = "") As Form1
         Dim i As Short
         ' what a failed test left open is closed first
         結果.updtF = False
@@ -52,7 +52,7 @@ Public Class ResultTests
     ''' <summary>
     ''' Types the scores of a row of the two-player grid (cells 4 and 8) as the user does.
     ''' </summary>
-    Private Shared Sub 得点(ByVal 行 As Short, ByVal 左 As String, ByVal 右 As String)
+    Friend Shared Sub 得点(ByVal 行 As Short, ByVal 左 As String, ByVal 右 As String)
         結果.GridView1.Rows(行).Cells(4).Value = 左
         結果.GridView1.Rows(行).Cells(8).Value = 右
     End Sub
@@ -82,7 +82,7 @@ Public Class ResultTests
     ''' <summary>
     ''' The advancing names shown on the sheet, in order.
     ''' </summary>
-    Private Shared Function 勝ち上り() As String
+    Friend Shared Function 勝ち上り() As String
         Return String.Join(",", Txt4.Skip(1).Where(Function(t) t.Visible = "0").Select(Function(t) t.Text))
     End Function
 
