@@ -694,6 +694,11 @@ Friend Class Form4
 
     End Sub
 
+    ' Mono raises no RowsAdded for the new row that typing adds, only UserAddedRow.
+    Private Sub GridView1_UserAddedRow(ByVal sender As Object, ByVal e As DataGridViewRowEventArgs) Handles GridView1.UserAddedRow
+        GridView1_RowsAdded(sender, New DataGridViewRowsAddedEventArgs(e.Row.Index, 1))
+    End Sub
+
     Private Sub Form4_Closed(ByVal sender As Object, ByVal e  As System.EventArgs) Handles MyBase.Closed
         On Error Resume Next
 

@@ -1295,12 +1295,14 @@ Partial Friend Class Form7
     End Sub
 
     ''' <summary>
-    ''' An empty selection cancels any pending move. During a forced move the rows must survive
-    ''' removal, so the flag skips this.
+    ''' An empty selection lets the captured rows go, but not while a move is pending: Mono's right
+    ''' click on the target row's header empties the selection on its way (a click on a No cell
+    ''' gives the move up). During a forced move the rows must survive removal, so the flag skips
+    ''' this.
     ''' </summary>
     Private Sub NameGrid_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles NameGrid.SelectionChanged
         On Error Resume Next
-        If Not 強制解除中 AndAlso NameGrid.SelectedRows.Count = 0 Then
+        If Not 強制解除中 AndAlso MoveRow = 0 AndAlso NameGrid.SelectedRows.Count = 0 Then
             SelRelease()
         End If
     End Sub
@@ -2046,6 +2048,8 @@ ErrProc:
 
         r = e.RowIndex : c = e.ColumnIndex
 
+        ' Mono's grid starts no edit on a click on the new row once the focus has left the grid.
+        If r = NameGrid.RowCount - 1 And c >= 0 And Not NameGrid.IsCurrentCellInEditMode Then NameGrid.BeginEdit(False)
 
         ' A click on the corner header only clears the selection.
         If r = -1 AndAlso c = -1 Then
@@ -2124,6 +2128,28 @@ ErrProc:
         End With
 
     End Sub
+
+    ''' <summary>
+    ''' Mono's grid raises CellMouseDown and CellMouseUp for no click on a header (Windows raises
+    ''' them with row or column -1), so its MouseDown and MouseUp hand header clicks on to them.
+    ''' </summary>
+    Private Sub NameGrid_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs) Handles NameGrid.MouseDown
+        Dim h As DataGridViewCellMouseEventArgs = 見出しクリック(e)
+        If Not h Is Nothing Then NameGrid_CellMouseDown(sender, h)
+    End Sub
+
+    Private Sub NameGrid_MouseUp(ByVal sender As Object, ByVal e As MouseEventArgs) Handles NameGrid.MouseUp
+        Dim h As DataGridViewCellMouseEventArgs = 見出しクリック(e)
+        If Not h Is Nothing Then NameGrid_CellMouseUp(sender, h)
+    End Sub
+
+    Private Function 見出しクリック(ByVal e As MouseEventArgs) As DataGridViewCellMouseEventArgs
+        Dim ht As DataGridView.HitTestInfo = NameGrid.HitTest(e.X, e.Y)
+        Select Case ht.Type
+            Case DataGridViewHitTestType.ColumnHeader, DataGridViewHitTestType.RowHeader, DataGridViewHitTestType.TopLeftHeader
+                見出しクリック = New DataGridViewCellMouseEventArgs(ht.ColumnIndex, ht.RowIndex, e.X, e.Y, e)
+        End Select
+    End Function
 
     Private Sub NameGrid_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles NameGrid.DragEnter
         On Error Resume Next

@@ -390,7 +390,8 @@ Friend Class FormO
 
     End Sub
 
-    Private Sub GridView1_CellMouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles GridView1.CellMouseUp
+    ' Mono's grid raises no CellMouseUp for a header click; ColumnHeaderMouseClick comes on both.
+    Private Sub GridView1_CellMouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles GridView1.ColumnHeaderMouseClick
 
         On Error Resume Next
 

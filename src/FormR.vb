@@ -1341,7 +1341,8 @@ ByVal eventArgs As System.EventArgs)
             ' restored.
             If RowNo > sotionTotal Or RowNo <= 0 Then
                 MsgBox("見出し行の位置がデータ行の範囲外です")
-                MGyo.Text = OriginalText
+                ' Mono raises TextChanged again for an unchanged text, which would repeat the message.
+                If MGyo.Text <> OriginalText Then MGyo.Text = OriginalText
                 Exit Sub
             End If
 

@@ -43,24 +43,19 @@ Public Class EntrantTests
     ''' <summary>
     ''' A mouse click on the list: r = -1 is a column header, c = -1 a row header.
     ''' </summary>
-    Private Shared Sub クリック(ByVal r As Integer, ByVal c As Integer, ByVal b As MouseButtons, Optional ByVal 離す As Boolean = True)
-        Dim e As New DataGridViewCellMouseEventArgs(c, r, 0, 0, New MouseEventArgs(b, 1, 0, 0, 0))
-        イベント(F7, If(離す, "NameGrid_CellMouseUp", "NameGrid_CellMouseDown"), e)
+    Private Shared Sub クリック(ByVal r As Integer, ByVal c As Integer, ByVal b As MouseButtons)
+        グリッドクリック(F7.NameGrid, r, c, b)
     End Sub
 
     ''' <summary>
-    ''' Row 元 selected and moved through the row menu: 行の移動, a right click on row 先's header
-    ''' (which under Mono selects that row alone), then 挿入.
+    ''' Row 元 selected and moved through the row menu: a click on its header, 行の移動 from the
+    ''' header's right click, a right click on row 先's header, then 挿入.
     ''' </summary>
     Private Shared Sub 行を移す(ByVal 元 As Integer, ByVal 先 As Integer, ByVal 挿入 As ToolStripMenuItem)
-        F7.NameGrid.ClearSelection()
-        F7.NameGrid.Rows(元).Selected = True
         クリック(元, -1, MouseButtons.Left)
-        クリック(元, -1, MouseButtons.Right, False)
+        クリック(元, -1, MouseButtons.Right)
         F7.行の移動.PerformClick()
-        F7.NameGrid.Rows(先).Selected = True
-        F7.NameGrid.Rows(元).Selected = False
-        クリック(先, -1, MouseButtons.Right, False)
+        クリック(先, -1, MouseButtons.Right)
         挿入.PerformClick()
     End Sub
 
@@ -69,7 +64,7 @@ Public Class EntrantTests
         新規()
         Dim f As Form7 = 一覧({"山田", "佐藤"})
         ' a typed edit is one undo step
-        クリック(1, 2, MouseButtons.Left, False)
+        クリック(1, 2, MouseButtons.Left)
         f.NameGrid.Rows(1).Cells(2).Value = "山田太郎"
         f.CmdUndo.PerformClick()
         Assert.Equal("山田,佐藤", 列(2))
@@ -88,14 +83,20 @@ Public Class EntrantTests
             F7.NameGrid.EndEdit()
             Assert.Equal(k & ",2", 列(1))
         Next
+        ' a click on the new row begins its edit, also once a button has had the focus
+        F7.CmdSortSd.Focus()
+        クリック(3, 2, MouseButtons.Left)
+        F7.NameGrid.EditingControl.Text = "新人"
+        F7.NameGrid.EndEdit()
+        Assert.Equal("山田太郎,佐藤,新人", 列(2))
         ' the main window's undo keeps the list as it was closed, every column of it
         F7.NameGrid.Rows(2).Cells(6).Value = "甲"
         F7.Close()
         本体().試合番号を表示.PerformClick()
         本体().CmdUndo.PerformClick()
         本体().Cmd選手.PerformClick()
-        Assert.Equal("8,2", 列(1))
-        Assert.Equal(",甲", 列(6))
+        Assert.Equal("8,2,", 列(1))
+        Assert.Equal(",甲,", 列(6))
         F7.Close()
     End Sub
 
@@ -157,17 +158,16 @@ Public Class EntrantTests
         ' select row 1, move it below row 3
         行を移す(1, 3, f.この行の下に挿入)
         Assert.Equal("b,c,a,d", 列(2))
-        ' a blank row above row 2, then delete rows 3 and 4 (Mono's right click leaves row 4 alone selected)
-        f.NameGrid.ClearSelection()
-        クリック(2, -1, MouseButtons.Right, False)
+        ' a blank row above row 2, then delete rows 3 and 4 (a click on 4, shift held for 3; Mono's
+        ' right click then leaves row 4 alone selected)
+        クリック(2, 2, MouseButtons.Left)
+        クリック(2, -1, MouseButtons.Right)
         f.行の上に空白行挿入.PerformClick()
         Assert.Equal("b,,c,a,d", 列(2))
-        f.NameGrid.ClearSelection()
+        グリッドクリック(f.NameGrid, 4, -1, MouseButtons.Left, 離す:=False)
         f.NameGrid.Rows(3).Selected = True
-        f.NameGrid.Rows(4).Selected = True
-        クリック(4, -1, MouseButtons.Left)
-        f.NameGrid.Rows(3).Selected = False
-        クリック(4, -1, MouseButtons.Right, False)
+        グリッドクリック(f.NameGrid, 4, -1, MouseButtons.Left, 押す:=False)
+        クリック(4, -1, MouseButtons.Right)
         f.行の削除.PerformClick()
         Assert.Equal("b,,d", 列(2))
         f.CmdUndo.PerformClick()
@@ -208,8 +208,8 @@ Public Class EntrantTests
         Dim f3 As Form3 = Global.TnmtPro.exe.My.MyProject.Forms.Form3
         f.CmdSyozoku.PerformClick()
         ' clicks on No cells fill the first empty start and end boxes
-        クリック(2, 1, MouseButtons.Left, False)
-        クリック(4, 1, MouseButtons.Left, False)
+        クリック(2, 1, MouseButtons.Left)
+        クリック(4, 1, MouseButtons.Left)
         Assert.Equal("2", f3.SrtID(0).Text)
         Assert.Equal("4", f3.EndID(0).Text)
         f3.zokusei(0).Text = "東高"
@@ -221,8 +221,12 @@ Public Class EntrantTests
         Dim fo As FormO = Global.TnmtPro.exe.My.MyProject.Forms.FormO
         f.CmdSheed.PerformClick()
         Assert.False(f.Enabled)
+        ' a click on the 選手名 header sorts the left list, a second one the other way round
+        グリッドクリック(fo.GridView1, -1, 2, MouseButtons.Left)
+        グリッドクリック(fo.GridView1, -1, 2, MouseButtons.Left)
+        Assert.Equal("e,d,c,b,a", String.Join(",", Enumerable.Range(1, 5).Select(Function(r) fo.GridView1.Rows(r).Cells(2).Value)))
         ' a double-click gives the next seed: c is 1, then a is 2
-        For Each r As Integer In {3, 1}
+        For Each r As Integer In {3, 4}
             イベント(fo, "GridView1_CellMouseDoubleClick", New DataGridViewCellMouseEventArgs(2, r, 0, 0, New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0)))
         Next
         fo.CmdSheedUpdt.PerformClick()
@@ -254,6 +258,18 @@ Public Class EntrantTests
         Assert.Equal("山田,鈴木", 列(2))
         Assert.Equal("A高,C" & vbLf & "高", 列(3))
         Assert.Equal(",2", 列(4))
+        fr.Close()
+        ' no heading row: unticked, it says so no more than .NET would (twice), and the import
+        ' then takes record 1 as a player
+        応答("Yes")
+        F7.CmdDel.PerformClick()
+        fr = 取込(csv)
+        応答()
+        fr.Check1.Checked = False
+        Assert.Equal(2, 見た画面.Count)
+        GetType(FormR).GetMethod("TxtIX_DragDrop", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(fr, {fr._TxtIX_2, New DragEventArgs(New DataObject("2列目"), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)})
+        fr.OK.PerformClick()
+        Assert.Equal("名前,山田,佐藤,鈴木", 列(2))
         fr.Close()
         F7.Close()
     End Sub

@@ -145,11 +145,18 @@ Public Class ResultTests
         Dim g As FormG = Global.TnmtPro.exe.My.MyProject.Forms.FormG
         g.Txt試合順.Text = "一戦" & vbCrLf & "二戦" & vbCrLf & "三戦"
         g.CmdOK.PerformClick()
+        ' each bout's score typed into the new row, which gets its label and "-" as it is added
         For i = 0 To 2
-            詳細.GridView1.RowCount = i + 2
-            詳細.GridView1.Rows(i).Cells(1).Value = "甲" & i
-            詳細.GridView1.Rows(i).Cells(IIf(i = 1, 6, 2)).Value = "*"
-            詳細.GridView1.Rows(i).Cells(7).Value = "乙" & i
+            With 詳細.GridView1
+                .CurrentCell = .Rows(i).Cells(3)
+                .BeginEdit(True)
+                .EditingControl.Text = "1"
+                .EndEdit()
+                Assert.Equal("-", .Rows(i).Cells(4).Value)
+                .Rows(i).Cells(1).Value = "甲" & i
+                .Rows(i).Cells(IIf(i = 1, 6, 2)).Value = "*"
+                .Rows(i).Cells(7).Value = "乙" & i
+            End With
         Next i
         Assert.Equal("三戦", 詳細.GridView1.Rows(2).Cells(0).Value)
         詳細.CmdOK.PerformClick()
@@ -157,7 +164,7 @@ Public Class ResultTests
         Dim d As txdt = Txt9(admin.Tcnt(9))
         Assert.Equal("TD", d.kind)
         Assert.Equal(CShort(1), d.Pc)
-        Assert.StartsWith("1#$1#$*#$#$2#$2#$#$#$甲0#$乙0#$一戦#$#%", d.Text)
+        Assert.StartsWith("1#$1#$*#$1#$2#$2#$#$#$甲0#$乙0#$一戦#$#%", d.Text)
         Assert.True(d.Width > 0 And d.Height > 0)
         ' 得点詳細の行間 4.0 mm: the three bouts are drawn as rows that far apart, the last at the box's foot
         本体().得点詳細の行間.PerformClick()

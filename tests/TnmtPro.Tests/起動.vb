@@ -67,6 +67,19 @@ Friend Module 起動
         f.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.Public).Invoke(f, New Object() {f, If(e, EventArgs.Empty)})
     End Sub
 
+    ''' <summary>
+    ''' A mouse press and release on grid g, at row r and column c (-1 is a header), through the
+    ''' grid's own mouse handling in Mono's order (press, click, release), so that it raises the
+    ''' events Mono's grid raises for a click.
+    ''' </summary>
+    Friend Sub グリッドクリック(ByVal g As DataGridView, ByVal r As Integer, ByVal c As Integer, ByVal b As MouseButtons, Optional ByVal 押す As Boolean = True, Optional ByVal 離す As Boolean = True)
+        Dim x As Integer = If(c < 0, g.RowHeadersWidth \ 2, g.GetColumnDisplayRectangle(c, False).X + 4)
+        Dim y As Integer = If(r < 0, g.ColumnHeadersHeight \ 2, g.GetRowDisplayRectangle(r, False).Y + 4)
+        For Each m As String In {If(押す, "OnMouseDown", ""), If(離す, "OnMouseClick", ""), If(離す, "OnMouseUp", "")}.Where(Function(n) n <> "")
+            GetType(DataGridView).GetMethod(m, 隠).Invoke(g, {New MouseEventArgs(b, 1, x, y, 0)})
+        Next
+    End Sub
+
     Private Const 隠 As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
     Friend ReadOnly 見た画面 As New List(Of String)
     Private ReadOnly 答え As New Queue(Of Object)
