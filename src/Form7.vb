@@ -2134,11 +2134,13 @@ ErrProc:
     ''' them with row or column -1), so its MouseDown and MouseUp hand header clicks on to them.
     ''' </summary>
     Private Sub NameGrid_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs) Handles NameGrid.MouseDown
+        On Error Resume Next
         Dim h As DataGridViewCellMouseEventArgs = 見出しクリック(e)
         If Not h Is Nothing Then NameGrid_CellMouseDown(sender, h)
     End Sub
 
     Private Sub NameGrid_MouseUp(ByVal sender As Object, ByVal e As MouseEventArgs) Handles NameGrid.MouseUp
+        On Error Resume Next
         Dim h As DataGridViewCellMouseEventArgs = 見出しクリック(e)
         If Not h Is Nothing Then NameGrid_CellMouseUp(sender, h)
     End Sub
