@@ -128,9 +128,9 @@ Partial Friend Class Form7
 
     ''' <summary>
     ''' Copies every grid row, including the hidden row 0 and the placeholder, into GrdTxt. This
-    ''' keeps the list across closing and reopening the form.
+    ''' keeps the list across closing and reopening the form, and in each undo snapshot (TmpSave).
     ''' </summary>
-    Private Sub Tmp_GridSave()
+    Friend Sub Tmp_GridSave()
         On Error Resume Next
         Dim r, c As Short
         GrdTxt = Nothing
@@ -1182,7 +1182,10 @@ Partial Friend Class Form7
         With NameGrid
 
             ' SortF 1 and 2 map to SortOrder.Ascending and SortOrder.Descending. The key columns
-            ' are the headers in KeyCol, in click order.
+            ' are the headers in KeyCol, in click order. Mono's Sort drops the current cell without
+            ' ending the row being added, which then gets no cell of a column added later (並1, 並2):
+            ' the current cell is left first.
+            .CurrentCell = Nothing
             .Sort(New CustomComparer(CType(SortF, System.Windows.Forms.SortOrder)))
 
         End With

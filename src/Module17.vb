@@ -637,6 +637,7 @@ Module Module17
         Dim undoIx, No As Short
 
         undoIx = tmpix(tmpNo) : No = 0
+        If IsLoad("選手一覧(チーム一覧)") Then Form7.Tmp_GridSave()
 
         OutStream = New FileStream(TmpUndo(undoIx), FileMode.Create)
         Call FileSave(No, True)

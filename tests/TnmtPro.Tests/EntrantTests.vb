@@ -185,10 +185,16 @@ Public Class EntrantTests
         Dim f As Form7 = 一覧({"a", "b", "c", "d"}, {"A", "A", "B", "B"})
         f.NameGrid.Rows(3).Cells(4).Value = 1
         f.NameGrid.Rows(4).Cells(4).Value = 2
-        ' 4 slots take numbers 1,4,3,2: seeds 1 and 2 at the ends, a (3) and b (4) between
+        ' after a header sort with the current cell on the new row, d,c,b,a; 4 slots take numbers
+        ' 1,4,3,2: seeds 1 and 2 at the ends, a (4) and b (3) between
+        f.NameGrid.CurrentCell = f.NameGrid.Rows(5).Cells(2)
+        クリック(-1, 2, MouseButtons.Left)
+        クリック(-1, 2, MouseButtons.Right)
+        応答("OK")
+        f.降順ソート.PerformClick()
         応答("Yes")
         f.CmdSort.PerformClick()
-        Assert.Equal("c,b,a,d", 列(2))
+        Assert.Equal("c,a,b,d", 列(2))
         Assert.False(f.NameGrid.Rows(0).Visible)
         ' five of one club cannot be kept apart: Form10 shows the log
         f.Close()
@@ -348,6 +354,12 @@ Public Class EntrantTests
         Assert.Equal(",,1,2", 列(4))
         Assert.Equal("1", Txt1(tx(1, 1, 1)).Text)
         Assert.False(名前描画(1))
+        ' the main window's undo after a drop made from the open list brings the list back with it
+        F7.CmdDownAll.PerformClick()
+        F7.Close()
+        本体().CmdUndo.PerformClick()
+        本体().Cmd選手.PerformClick()
+        Assert.Equal("a,b,c,d", 列(2))
         F7.Close()
     End Sub
 
