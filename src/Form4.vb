@@ -174,7 +174,7 @@ Friend Class Form4
 								行の追加()
 								key = r2
 							End If
-							.Rows(key).Cells(7).Value = al(A)
+							.Rows(r2).Cells(7).Value = al(A)
 						Next 
 					End If
 				End If
@@ -279,7 +279,7 @@ Friend Class Form4
             For C = 1 To admin.lcnt(2)
                 If Lin2(C).Wx = ix And Lin2(C).Visible = "0" Then
                     ' 関連線の終点
-                    If InStr("," & Lin2(C).LNo & ",", "," & CStr(Txt9(B).No) & ",") > 0 Then
+                    If InStr("," & Lin2(C).LNo & ",", "," & CStr(No1) & ",") > 0 Then
                         Txt9(B).SNo = Lin2(C).SNo
                         Exit For
                     End If
