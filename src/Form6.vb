@@ -162,8 +162,8 @@ Friend Class Form6
 	Private Sub CmdBack_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmdBack.Click
 		On Error Resume Next
 		
-		' The handlers are attached by now, so refilling the boxes fires TextChanged and sets
-		' CHECK again.
+		' The handlers are attached by now, but TextChanged ignores text that matches yohaku, so
+		' refilling the boxes leaves CHECK as it is.
 		Call Yohaku_Set()
 		Txt余白セット()
 	End Sub
@@ -332,6 +332,7 @@ Friend Class Form6
 		index = CShort(Replace(eventSender.Name, "_Txt余白_", ""))
 		
 		i = index
+		If Txt余白(i).Text = CStr(CShort(yohaku(i))) Then Exit Sub
 		If Not IsNumeric(Txt余白(i).Text) Then 
 			MsgBox("数字を入力してください")
 			Txt余白(i).Focus()
@@ -354,6 +355,7 @@ Friend Class Form6
 		index = CShort(Replace(eventSender.Name, "_Txt余白_", ""))
 		
 		i = index
+		If Txt余白(i).Text = CStr(CShort(yohaku(i))) Then Exit Sub
 		If Not IsNumeric(Txt余白(i).Text) Then 
 			MsgBox("数字を入力してください")
 			Txt余白(i).Focus()
