@@ -1365,9 +1365,9 @@ Partial Friend Class Form7
                     s = ""
                     For j = 1 To 6
                         If Nz(.Rows(r).Cells(j).Value, "") <> "" Then
-                            ' Only values that contain a line feed are quoted.
-                            If InStr(.Rows(r).Cells(j).Value, vbLf) > 0 Then
-                                s = s & """" & .Rows(r).Cells(j).Value & """"
+                            ' Values that contain a line feed, a comma or a quote are quoted.
+                            If InStr(.Rows(r).Cells(j).Value, vbLf) > 0 OrElse InStr(.Rows(r).Cells(j).Value, ",") > 0 OrElse InStr(.Rows(r).Cells(j).Value, """") > 0 Then
+                                s = s & """" & Replace(.Rows(r).Cells(j).Value, """", """""") & """"
                             Else
                                 s = s & .Rows(r).Cells(j).Value
                             End If
@@ -1385,6 +1385,10 @@ Partial Friend Class Form7
         csvWriter3.Close()
         Exit Sub
 Cancel_close:
+        On Error GoTo -1
+        On Error Resume Next
+        If csvWriter3 IsNot Nothing Then csvWriter3.Close()
+        MsgBox("ファイルを保存できませんでした")
 
     End Sub
 
@@ -1848,6 +1852,12 @@ ErrProc:
         End If
 
 
+        ' Later positions are discarded, and the slot chosen is one that no earlier position maps.
+        Array.Clear(Undoix, UndoNo + 1, 8 - UndoNo)
+        Do While Array.IndexOf(Undoix, Undoixc, 1, UndoNo - 1) >= 0
+            Undoixc = Undoixc Mod 8 + 1
+        Loop
+
         Undoix(UndoNo) = Undoixc
         Fix = Undoix(UndoNo)
 
@@ -1922,7 +1932,7 @@ ErrProc:
     End Sub
 
     ''' <summary>
-    ''' Only clicks in columns 1 to 6 of rows 1 through RowCount - 3 arm dtMouseClick.
+    ''' Only clicks in columns 1 to 6 of rows 1 through RowCount - 2 arm dtMouseClick.
     ''' CellValueChanged then records a typed edit as a single "文字修正" step, and values written by
     ''' code record nothing.
     ''' </summary>
@@ -1934,7 +1944,7 @@ ErrProc:
         c = e.ColumnIndex : r = e.RowIndex
 
         dtMouseClick = False
-        If c >= 1 AndAlso c <= 6 AndAlso r >= 1 AndAlso r < NameGrid.RowCount - 2 Then
+        If c >= 1 AndAlso c <= 6 AndAlso r >= 1 AndAlso r <= NameGrid.RowCount - 2 Then
             dtMouseClick = True
         End If
 
