@@ -67,11 +67,11 @@ Friend Class Form8
         Form1.CmdUndo.Enabled = False
         Me.Text = "(第" & NowFight & "回戦) 試合結果入力"
 
-        ' ap = -1 drops the last round from the list for bracket type "３" unless MaxFt, Fight and
+        ' ap = -1 drops the last round from the list for bracket type "3" unless MaxFt, Fight and
         ' lcnt all agree. The same ap is passed to 勝者座標更新.
         ap = 0
         Select Case wk(ix).Tnmtype
-            Case "３"
+            Case "3"
                 If wk(ix).MaxFt = wk(ix).Fight Then
                     If wk(ix).Fight <> wk(ix).lcnt Then ap = -1
                 Else
@@ -1383,7 +1383,7 @@ Friend Class Form8
 
             PrintLine(t, S_MIDASHI)
             For i = 1 To admin.Tcnt(9)
-                If Txt9(i).Text <> "" Then
+                If Txt9(i).Text <> "" And Txt9(i).Visible <> "2" Then
                     str = CStr(Txt9(i).Wx) & "," & CStr(Txt9(i).Ft) & "," & CStr(Txt9(i).No) & "," & _
                                 CStr(Txt9(i).Fontp) & "," & CStr(Txt9(i).Pc) & "," & Txt9(i).Text & "," & _
                                 CStr(Txt9(i).Page) & "," & Txt9(i).Visible & "," & CStr(Txt9(i).SNo)
@@ -1392,7 +1392,6 @@ Friend Class Form8
             Next i
             FileClose(t)
         End If
-        admin.Tcnt(9) = c
 
         If Err.Number <> 0 Then
             MsgBox("書込み中エラーが発生しました" & Err.Description)
