@@ -30,8 +30,8 @@ Friend Class FormC
 
         '初期値格納
         For i = 1 To 4
-            ' work is written only here. Restore therefore always brings back the values from when
-            ' the dialog opened, even after stepping to another slot.
+            ' work is also refreshed by DataSet, so Restore brings back the values of the slot
+            ' currently shown.
             work(i) = Text1(i).Text
         Next
 
@@ -92,6 +92,7 @@ Friend Class FormC
                 rows = UBound(buff) + 1
             End If
             Text1(ij).Text = str
+            work(ij) = Text1(ij).Text
             Text1(ij).Top = yoko
             ' 23.3 per line, e.g. 3 lines give a height of 69.9.
             Text1(ij).Height = 23.3 * rows
