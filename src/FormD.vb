@@ -111,7 +111,7 @@ Partial Friend Class FormD
                 項目隙間.Text = Format(BFont(wFp).Δww / 56.7F, "##0.0")
                 Label2.Enabled = True
             Case Else
-                文字間隔.Text = CStr(文字間隔取得(wFp))
+                文字間隔.Text = CStr(wFont.ww)
             End Select
         Else
             Aid = tx(2, act.No, ix)                     ' Form1のTxtへの添字取得
@@ -128,6 +128,7 @@ Partial Friend Class FormD
         Label6(0).Text = BFont(wFp).FontName & vbLf & "ｻｲｽﾞ:" & BFont(wFp).FontSize
         Label6(1).Text = BFont(wFp).FontName & vbLf & "ｻｲｽﾞ:" & BFont(wFp).FontSize
 
+        Flg = False
         配列のイベントセット()                          '1998/10/07 追加
     End Sub
     Private Sub コントロールの配列セット()
@@ -414,7 +415,7 @@ Partial Friend Class FormD
         Form1.Show()
     End Sub
 
-    Private Sub Text1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles 項目隙間.Click
+    Private Sub Text1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles 項目隙間.Click, 項目隙間.TextChanged
 
         '項目隙間の変更を監視する。
         'UPGRADE_WARNING: IsNumeric の新しい動作をすばやく取得するためには、アイテムをクリックしてください。 をクリックしてください。
