@@ -92,7 +92,7 @@ Friend Class FormE
         ' automatic one.
         MSz(ix).yagura = "0"
         枠内基本サイズ設定(ix)
-        ΔW = IIf(wk(ix).Tnmtype = "1", MSz(ix).Δh, MSz(ix).Δw) / 56.7! + 0.05
+        ΔW = IIf(wk(ix).Tnmtype = "1", MSz(ix).Δh, MSz(ix).Δw) / 56.7!
         Text1.Text = Format(ΔW, "##0.0")
         sStr = Text1.Text
 
