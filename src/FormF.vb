@@ -449,7 +449,9 @@ L0:
 
     Private Sub コメントを保存_Click(sender As Object, e As EventArgs) Handles コメントを保存.Click
         On Error GoTo L0
+        Dim sw As System.IO.StreamWriter = Nothing
         CommonDialogSave.InitialDirectory = Sv.Fdir(3)
+        If IO.File.Exists(Sv.Fdir(3)) Then CommonDialogSave.InitialDirectory = IO.Path.GetDirectoryName(Sv.Fdir(3))
 
         If CommonDialogSave.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
         ' A name containing ".txt" or ".rtf" anywhere is kept as it is; otherwise ".txt" is added,
@@ -460,11 +462,14 @@ L0:
         ' The full file name is kept so the next dialog opens in the same place.
         Sv.Fdir(3) = CommonDialogSave.FileName
         ' Writes plain UTF-8 without a BOM, even when the name ends in ".rtf".
-        Dim sw As New System.IO.StreamWriter(CommonDialogSave.FileName, False,
+        sw = New System.IO.StreamWriter(CommonDialogSave.FileName, False,
                 New System.Text.UTF8Encoding(False))
         sw.Write(RTextBox1.Text)
         sw.Close()
 L0:
+        On Error GoTo -1
+        On Error Resume Next
+        If sw IsNot Nothing Then sw.Close()
     End Sub
 
     Private Sub コメントを開く_Click(sender As Object, e As EventArgs) Handles コメントを開く.Click
@@ -482,7 +487,9 @@ L0:
                 FilePath = IO.Path.GetFileName(TFile)
                 Sv.Fdir(3) = TFile
 
+                Dt5 = Nothing
                 Dt5 = System.IO.File.ReadAllBytes(TFile)
+                If Dt5 Is Nothing Then Continue For
                 Dim fs As New System.IO.FileStream(TFile,
                         System.IO.FileMode.Open,
                         System.IO.FileAccess.Read)
