@@ -60,6 +60,10 @@ Partial Friend Class FormG
 			End If
 		Next 
 		
+		For Kaisu = Count + 1 To 10
+			Sv.Siaijyun(Kaisu) = ""
+		Next Kaisu
+		
 		Form4.ResizeEtc()
 		Me.Close()
 
