@@ -63,8 +63,8 @@ Partial Friend Class FormH
                 Label7.Visible = True
                 swk = Split(Txt3(i).Text, vbLf)
                 fn = False
-                If IsNumeric(LstNo) Then
-                    For ic As Short = 1 To LstNo.Items.Count   'カウントから数字にVer2018/7/20
+                If Trim(swk(0)) <> "" Then
+                    For ic As Short = 0 To LstNo.Items.Count - 1   'カウントから数字にVer2018/7/20
                         If Trim(LstNo.Items(ic).ToString()) = Trim(swk(0)) Then
                             fn = True
                             Exit For
@@ -131,13 +131,13 @@ Partial Friend Class FormH
                 fn = False
                 ' Numbers already in the list are skipped, compared after trimming.
                 For i = 0 To LstNo.Items.Count - 1
-                    If Trim(LstNo.Items.Item(i).ToString()) = Trim(Txt3(cnt).Text) Then
+                    If Trim(LstNo.Items.Item(i).ToString()) = Trim(Split(Txt3(cnt).Text, vbLf)(0)) Then
                         fn = True
                         Exit For
                     End If
                 Next
                 If Not fn Then
-                    LstNo.Items.Add((Txt3(cnt).Text))
+                    LstNo.Items.Add((Split(Txt3(cnt).Text, vbLf)(0)))
                 End If
             End If
         Next
@@ -301,12 +301,12 @@ Partial Friend Class FormH
                                     ' A new sheet starts when the ZNO or kind changes, or when
                                     ' every slot on the current sheet is used.
                                     If zno <> wk(i).ZNO Or kind <> wk(i).kind Or KMAX > UBound(ct, 2) Then
-                                        KMAX = 1
-                                        zno = wk(i).ZNO
-                                        kind = wk(i).kind
                                         If zno <> wk(i).ZNO Or kind <> wk(i).kind Then
                                             mcnt = 0
                                         End If
+                                        KMAX = 1
+                                        zno = wk(i).ZNO
+                                        kind = wk(i).kind
                                         mcnt += 1
                                         cn1 += 1
                                         ' The template copy is inserted before sheet cn1, so it
@@ -612,11 +612,15 @@ Partial Friend Class FormH
         Dim r() As btn
         On Error Resume Next
         If Not Excel_Check(FPath, FName) Then
+            Call ExcelClose()
             Call Form_EnableSet(False, r, Me, "CmbFight")
             参照.Focus()
             Exit Sub
         End If
-        If Not RangeCHK() Then Exit Sub
+        If Not RangeCHK() Then
+            Call ExcelClose()
+            Exit Sub
+        End If
         Call Form_EnableSet(True, r, Me, "参照,CmbFight,CmdOpen")
         TAISEN.dir_Renamed = DirectoryGet(TxtPath.Text)
         TAISEN.FILE = FileNameGet2(TxtPath.Text).ToString
