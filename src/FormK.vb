@@ -97,6 +97,7 @@ Friend Class FormK
 			p.DashStyle = System.Drawing.Drawing2D.DashStyle.Dot
 		End If
 		g.DrawLine(p, 20, 17, 60, 17)
+		If LPic1.Image IsNot Nothing Then LPic1.Image.Dispose()
 		LPic1.Image = bm
 		p.Dispose()
 		g.Dispose()
@@ -110,6 +111,7 @@ Friend Class FormK
 			p2.DashStyle = System.Drawing.Drawing2D.DashStyle.Dot
 		End If
 		g2.DrawLine(p2, 20, 17, 60, 17)
+		If LPic2.Image IsNot Nothing Then LPic2.Image.Dispose()
 		LPic2.Image = bm2
 		p2.Dispose()
 		g2.Dispose()
@@ -159,8 +161,8 @@ Friend Class FormK
 			Else
 				VLine.ForeColor = ColorTranslator.ToOle(Dlg.Color)
 			End If
-			Dlg.Dispose()
 		End If
+		Dlg.Dispose()
 
 
 		Call 線見本表示()
