@@ -215,9 +215,9 @@ Friend Class FormO
         On Error Resume Next
 
         Dim i As Short
-        For i = 1 To GridView2.RowCount - 2
-            'ID(key)
-            GridView2.Rows(i).Cells(0).Value = i
+        For i = 1 To GridView2.RowCount - 1
+            'ｼｰﾄﾞ
+            GridView2.Rows(i).Cells(1).Value = i
         Next
 
 
@@ -287,7 +287,7 @@ Friend Class FormO
 
         '重複チェック
         With GridView1
-            ReDim SeedJdg(.RowCount)
+            ReDim SeedJdg(Short.MaxValue)
             For i = 1 To .RowCount - 1
                 If IsNumeric(.Rows(i).Cells(Sdcol).Value) Then
                     k = CShort(.Rows(i).Cells(Sdcol).Value)
@@ -299,8 +299,8 @@ Friend Class FormO
         End With
 
         '先頭・末尾チェック
-        If MinP <> 1 Then
-            ' Seeds must start at 1, or continue right after those already in GridView2. With
+        If MinP <> 1 Or GridView2.RowCount > 1 Then
+            ' Seeds must start at 1 when GridView2 is empty, or else continue right after those already in GridView2. With
             ' hidden row 0 plus three seeds, RowCount is 4, so a new run must start at 4. With no
             ' numeric seed at all, MinP stays 32767 and the check fails here.
             If MinP <> GridView2.RowCount Then
@@ -448,6 +448,7 @@ Friend Class FormO
             ' Restores the seed value kept in hidden column 6.
             GridView1.Rows(i).Cells(4).Value = GridView2.Rows(j).Cells(6).Value '団体選手名
             GridView2.Rows.RemoveAt(j)
+            Call Renum_ID()
 
             i = 0
             SortF(i) = 1        '//降順ならば1:昇順
