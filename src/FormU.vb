@@ -585,6 +585,7 @@ Partial Friend Class FormU
         If CShort(TxtFight1.Text) > CShort(TxtFight2.Text) Then
             MsgBox("終了回戦は開始回戦より大きな数字を入力して下さい")
             TxtFight2.Focus()
+            Exit Function
         End If
         If TxtPCnt.Text = "" Then
             MsgBox("場所数(コート数)を入力して下さい")
@@ -966,7 +967,7 @@ Partial Friend Class FormU
             End If
             ' This is the number of finals per place, at least 1. For example, 4 finals on 2
             ' places gives 2 each.
-            pcnt = Int(cnt / Siai.pcnt)
+            pcnt = -Int(-cnt / Siai.pcnt)
             If pcnt < 1 Then pcnt = 1
             '追加2015/01/27 /18
             p = -1
@@ -1120,7 +1121,7 @@ Partial Friend Class FormU
         On Error Resume Next
         Dim c As Control = Controls(ClickControl)
         If c IsNot Nothing Then
-            ClipTxt = Mid(CType(c, RichTextBox).Text, RTxtPlace.SelectionStart + 1, RTxtPlace.SelectionLength)
+            ClipTxt = Mid(CType(c, RichTextBox).Text, CType(c, RichTextBox).SelectionStart + 1, CType(c, RichTextBox).SelectionLength)
             My.Computer.Clipboard.Clear()
             My.Computer.Clipboard.SetText(ClipTxt)
         End If
@@ -1130,7 +1131,7 @@ Partial Friend Class FormU
         ClipTxt = Mid(RTxtPlace.Text, RTxtPlace.SelectionStart + 1, RTxtPlace.SelectionLength)
         My.Computer.Clipboard.Clear()
         My.Computer.Clipboard.SetText(ClipTxt)
-        RTxtPlace.Text = Replace(RTxtPlace.Text, ClipTxt, "")
+        RTxtPlace.Text = RTxtPlace.Text.Remove(RTxtPlace.SelectionStart, RTxtPlace.SelectionLength)
     End Sub
     Sub 貼り付け_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
         On Error Resume Next
