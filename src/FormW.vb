@@ -62,7 +62,7 @@ Friend Class FormW
                 Text1(i).Focus()
                 Exit Sub
             End If
-            If CShort(Text1(i).Text) < 0 Then
+            If CSng(Text1(i).Text) < 0 Then
                 MsgBox("0より大きい数を入力してください")
                 Text1(i).Focus()
                 Exit Sub
