@@ -159,8 +159,8 @@ Friend Class FormZ
                         End If
                     Next ii
 
-                    ' The import stops when no header cell equals FL(1).
-                    If cidx(1) = -1 Then
+                    ' The import stops when no header cell equals FL(2).
+                    If cidx(2) = -1 Then
                         MsgBox("チーム名が入力されていません" & vbLf & "処理を中止します")
                         wdb.Close()
                         wdb = Nothing
@@ -187,7 +187,9 @@ Nexter:
                 rec.MoveNext()
 
             Loop
+            rec.Close()
             rec = Nothing
+            wdb.Close()
             wdb = Nothing
         End With
 
@@ -349,7 +351,7 @@ ENDLIN:
         ' = 6 and c = 20 gives 20, 10 and then 5, so AllPg = 4. If nothing fits within 8
         ' doublings, AllPg keeps its previous value.
         For i = 1 To 8
-            Pz = CShort(sz / j)
+            Pz = CShort(Math.Ceiling(sz / j))
             If Pz <= pg Then
                 wtmp.AllPg = j
                 Exit For

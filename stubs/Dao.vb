@@ -88,6 +88,10 @@ Namespace Global.Microsoft.Office.Interop.Access.Dao
             pos += 1
         End Sub
 
+        Public Sub Close()
+            pos = rows.Count
+        End Sub
+
         Public ReadOnly Property Fields As Fields
             Get
                 Return New Fields(rows(pos))
