@@ -17,7 +17,7 @@ Public Class HIPanel
     Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
 
         MyBase.OnPaint(e)
-        Dim rc As New Rectangle(0, 0, e.ClipRectangle.Width, e.ClipRectangle.Height)
+        Dim rc As New Rectangle(0, 0, Me.Width, Me.Height)
         ControlPaint.DrawBorder(e.Graphics, rc, BorderColor, LineType)
     End Sub
 
@@ -33,7 +33,7 @@ Public Class HIPanel
             Try
                 dc = GetWindowDC(Me.Handle)
                 g = Graphics.FromHdc(dc)
-                ' Bounds gives the full panel size, and OnPaint takes only its width and height.
+                ' Bounds gives the full panel size, and OnPaint draws the border at the panel's own size.
                 OnPaint(New System.Windows.Forms.PaintEventArgs(g, Me.Bounds))
             Catch ex As Exception
             End Try
