@@ -332,6 +332,7 @@ Module Module14
                             End If
                         End If
                     Next
+                    If WakuOnLine Then Exit For
                 End If
             End If
         Next
