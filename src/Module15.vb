@@ -160,7 +160,7 @@ Module Module15
             If Lin1(i).Visible = "0" And Lin1(i).Wx = ix Then
                 strW = Split(Lin1(i).LNo, ",", -1, CompareMethod.Text)
                 For u = LBound(strW) To UBound(strW)
-                    If strW(u) <> "" Then
+                    If IsNumeric(strW(u)) Then
                         w = CShort(strW(u))
                         v = Lin1(i).Ft
                         x = Lin1(i).SFt
@@ -246,7 +246,7 @@ Module Module15
             Case "TO" : KindIdx = 6
             Case "CW" : KindIdx = 7
             Case "TG" : KindIdx = 8
-            Case "BV" : KindIdx = 9
+            Case "TV", "BV" : KindIdx = 9
             Case "CT" : KindIdx = 10
             Case "TD" : KindIdx = 0
             Case "TM" : KindIdx = 11
