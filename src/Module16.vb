@@ -4,6 +4,7 @@ Imports System.Drawing.Text
 Imports System.Text.RegularExpressions
 
 Module Module16
+    Private gobjBmp As Bitmap
     Public Structure szget
         Dim w As Single
         Dim sp As Single
@@ -106,6 +107,7 @@ Module Module16
             pen.DashStyle = DashStyle.Dot
         End If
         eg.DrawRectangle(pen, l, t, w, h)
+        pen.Dispose()
     End Sub
     Sub 丸みのある長方形(ByRef l As Single, ByRef t As Single, ByRef w As Single, ByRef h As Single, ByRef eg As Object, ByRef box As spdt)
         On Error Resume Next
@@ -992,7 +994,9 @@ Module Module16
         End If
         ' A size of 0 is treated as 9. The size is multiplied by TwipsPerPixelX, which is why the
         ' 調整 functions divide by 9 times TwipsPerPixelX to get size over 9; 18 gives r = 2.
+        Dim oldFnt As Font = fnt
         fnt = New Font(BFont(fpx).FontName, If(BFont(fpx).FontSize = 0, 9, BFont(fpx).FontSize) * TwipsPerPixelX, fst)
+        If oldFnt IsNot Nothing AndAlso oldFnt IsNot fnt Then oldFnt.Dispose()
         Fontp = txt.Fontp
         If Err.Number <> 0 Then
         End If
@@ -1003,8 +1007,8 @@ Module Module16
         ' An SRate of 0 is treated as 100%.
         If admin.SRate = 0 Then admin.SRate = 100
         Dim rt As Single = admin.SRate / 100
-        Form1.用紙.Height = Paper.Height * rt / TwipsPerPixelX
-        Form1.用紙.Width = Paper.Width * rt / TwipsPerPixelY
+        Form1.用紙.Height = Paper.Height * rt / TwipsPerPixelY
+        Form1.用紙.Width = Paper.Width * rt / TwipsPerPixelX
         Form1.用紙.Top = 0
         Form1.用紙.Left = 0
         Form1.用紙.Visible = True
@@ -1013,7 +1017,8 @@ Module Module16
         ' high-quality smoothing and antialiased text as drawing.
         Dim bmp As Bitmap = New Bitmap(Form1.用紙.Width, Form1.用紙.Height)
         gobj = Graphics.FromImage(bmp)
-        bmp.Dispose()
+        If gobjBmp IsNot Nothing Then gobjBmp.Dispose()
+        gobjBmp = bmp
         gobj.SmoothingMode = Drawing.Drawing2D.SmoothingMode.HighQuality
         gobj.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAlias
 
