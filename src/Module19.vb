@@ -98,13 +98,13 @@ Module Module19
         RemoveLin(Lin3, admin.lcnt(3), MSQL, pg)
         RemoveLin(Lin4, admin.lcnt(4), MSQL, pg)
         RemoveLin(Lin5, admin.lcnt(5), MSQL, pg)
+        If admin.Pdcnt > 0 Then RemovePic(picdt, admin.Pdcnt, MSQL, pg)
 
         ' Entries and results carry no page test, so they need a frame list even when pg picked
         ' the other items.
         If MSQL = "" Then MSQL = MSQL1
         RemoveEntry(MSQL)
         If rdel = 0 Then RemoveResult(MSQL)
-        If admin.Pdcnt > 0 Then RemovePic(picdt, admin.Pdcnt, MSQL, pg)
 
     End Sub
 
@@ -283,6 +283,7 @@ Module Module19
         RepWakuTxt(Txt1, admin.Tcnt(1), rwk)
         RepWakuTxt(Txt2, admin.Tcnt(2), rwk)
         RepWakuTxt(Txt3, admin.Tcnt(3), rwk)
+        RepWakuTxt(Txt4, admin.Tcnt(4), rwk)
         RepWakuTxt(Txt5, admin.Tcnt(5), rwk)
         RepWakuTxt(Txt6, admin.Tcnt(6), rwk)
         RepWakuTxt(Txt7, admin.Tcnt(7), rwk)
