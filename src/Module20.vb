@@ -192,8 +192,8 @@ Module Module20
         ' Position and size are saved in twips for the next FormOpen処理.
         Fm(FidNo).Left_X = f.Left * TwipsPerPixelX
         Fm(FidNo).Top = f.Top * TwipsPerPixelY
-        Fm(FidNo).Height = f.Height * TwipsPerPixelX
-        Fm(FidNo).Width = f.Width * TwipsPerPixelY
+        Fm(FidNo).Height = f.Height * TwipsPerPixelY
+        Fm(FidNo).Width = f.Width * TwipsPerPixelX
 
         ' The main window's buttons come back only when the last tracked window closes. NoClose =
         ' True keeps them locked.
