@@ -77,6 +77,8 @@ Module Module23
         Call 罫線自動描画(bix, bix, False)
         Call 決定戦出場者セット(bix)
         Call 決定戦タイトル追加(bix, obj)
+        obj.Dispose()
+        bmp.Dispose()
         ' The error is cleared so it does not reach the caller.
         If Err.Number <> 0 Then
             Err.Clear()
@@ -348,7 +350,7 @@ Module Module23
                 ' If the next match is undecided, a type "2" placeholder is written only when this
                 ' line's first number equals that of the next match's line. The text is the match
                 ' number from rtx plus "の敗者".
-                If GetFirstNo(Lin1(VNo).LNo) = GetFirstNo(Lin1(L1No).LNo) Then
+                If GetFirstNo(Lin1(VNo).LNo) = GetFirstNo(If(wk(ix).Tnmtype = "3" And Ft = wk(ix).Fight, LNo1, Lin1(L1No).LNo)) Then
                     tno = rtx(Ft, GetFirstNo(Lin1(VNo).LNo), ix)
                     If tno <> 0 Then
                         cc1 = cc1 + 1
@@ -420,6 +422,7 @@ Module Module23
         ' The title sits directly above the frame, with its bottom edge at the frame's Top.
         Txt6(cnt).Top = wk(ix).Top - Txt6(cnt).Height
         sf.Dispose()
+        fnt.Dispose()
 
     End Sub
 
@@ -480,7 +483,7 @@ Module Module23
                 Txt1(tx(1, i, bix)).Text = i
                 Txt1(tx(2, i, bix)).Text = XNo(i, 1)
 
-                Lin3(tx(5, i, bix)).Visible = IIf(wk(ix).NameBoxPrv = 1, IIf(Txt1(tx(2, i, bix)).Text = "", "0", "1"), "0")
+                Lin3(tx(5, i, bix)).Visible = IIf(wk(bix).NameBoxPrv = 1, IIf(Txt1(tx(2, i, bix)).Text = "", "0", "1"), "0")
 
             End If
         Next
