@@ -111,7 +111,7 @@ Module Module24
                         ' Past the last frame the mapping stops. Later rows keep an empty entry,
                         ' and since Nothing compares equal to "" in VB, items on those rows are
                         ' left unchanged below.
-                        If Team + 1 > admin.wkcnt Then GoTo TeamEnd
+                        If Team + 1 > ee Then GoTo TeamEnd
                         Ym = 1
                         Team = Team + 1
                     End If
@@ -410,6 +410,7 @@ TeamEnd:
                     cn = Split(W, ",")
                     If IsNumeric(cn(0)) And IsNumeric(cn(1)) Then
                         Lin5(Lx).Wx = cn(0)
+                        Lin5(Lx).No = cn(1)
                         Lin5(Lx).Page = wk(CInt(cn(0))).Page
                     End If
                 End If
