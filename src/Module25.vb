@@ -285,7 +285,7 @@ NextI:
                 K = 0                                                   'シフト変数
                 ' This takes up to three passes. In passes 1 and 2, a block that already holds a
                 ' seeded member of the same club is skipped. In pass 3 the entrant is placed
-                ' anyway. If any position is still empty after a pass, every position is reset to
+                ' anyway. If any position is still empty after pass 1 or 2, every position is reset to
                 ' the pre-seeded Sit snapshot and the next pass starts over.
                 For j = 1 To 3
                     For i = 1 To c
@@ -346,7 +346,7 @@ NextC:
                     If sameF Then
                         Exit For   ' かんり済みなら抜ける
                     End If
-                    If j < 10 Then
+                    If j < 3 Then
                         For i = 1 To c
                             NameGrid.Rows(i).Cells(NCol).Value = Sit(i)
                         Next
@@ -512,8 +512,7 @@ NextC:
                                     For j = 1 To UBound(wBlock)
                                         If j <> i Then
                                             For O = wBlock(j).srt To wBlock(j).SEnd
-                                                If .Rows(O).Cells(3) IsNot Nothing And
-                                                    .Rows(O).Cells(4) Is Nothing Then
+                                                If .Rows(O).Cells(3).Value IsNot Nothing Then
                                                     If .Rows(M).Cells(3).Value = .Rows(O).Cells(3).Value Then GoTo NextC
                                                 End If
                                             Next
