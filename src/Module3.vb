@@ -195,7 +195,7 @@ Module Module3
         Dim szUB As Short
         Dim swUB As Short
         sxUB = IIf(xUB < s, xUB, s)
-        syUB = IIf(yUB < Fx, yUB, Fx)
+        syUB = IIf(yUB < Fx + 4, yUB, Fx + 4)
         szUB = IIf(zUB < 2, zUB, 2)
         swUB = IIf(wUB < wkcnt, wUB, wkcnt)
         For xx = 0 To sxUB
@@ -424,7 +424,9 @@ Module Module3
                 blk(Fx, yCnt, zCnt).gyo = 0
             Next zCnt
         Next yCnt
-        ' Maxima are raised from the values already in maxgyo, not rebuilt from 0.
+        ' The emptied page Fx restarts at 0; other maxima are raised from the values already in
+        ' maxgyo, not rebuilt from 0.
+        maxgyo(Fx) = 0
         For xCnt = 1 To xx
             For yCnt = 1 To yy
                 For zCnt = 1 To zz
@@ -607,7 +609,7 @@ Module Module3
         For i = 1 To admin.wkcnt
             If wk(i).Visible <> "2" And wk(i).ZNO = wCnt Then
                 If wk(i).SNo > Max Then
-                    Max = (wk(i).XNoPrv = True)
+                    Max = wk(i).SNo
                     NextSNo = wk(i).cnt
                 End If
             End If
@@ -746,8 +748,8 @@ Module Module3
         wEtUB = 0
         For i = 1 To etCnt
             ' Old entries outside the rebuilt range are kept: those before sp, those past ep when
-            ' ee < ep, and those past ee when ee > ep.
-            If oldEt(i).Wx < sp Or (ee < ep And oldEt(i).Wx > ep) Or (ee > ep And oldEt(i).Wx > ee) Then
+            ' ee <= ep, and those past ee when ee > ep.
+            If oldEt(i).Wx < sp Or (ee <= ep And oldEt(i).Wx > ep) Or (ee > ep And oldEt(i).Wx > ee) Then
                 wEtUB += 1
                 ReDim Preserve et(wEtUB)
                 et(wEtUB) = oldEt(i)
