@@ -190,7 +190,7 @@ Module Module5
         Dim j As Integer = admin.Tcnt(2)
         ReDim Preserve Txt2(j)
         With Txt2(j)
-            Dim B_ratio As Single = BFont(.Fontp).ww / 100
+            Dim B_ratio As Single = BFont(admin.Fontx(9)).ww / 100
             .id = j
             .kind = "TV"
             .Visible = "0"
@@ -513,7 +513,7 @@ Module Module5
                             End Select
                             Flg = Flg + 1
                             If Flg = 1 Then
-                                Pno = Lin1(Flg).PNo
+                                Pno = Lin1(vLN).PNo
                             Else
                                 Flg = 0
                             End If
@@ -765,7 +765,7 @@ Ill_Han:
 
         Lin1(id).Ft = Lin1(id).Ft + OneKeisen
 
-        Dim ttt As Short
+        Dim ttt As Short = CShort(id)
         Select Case wk(ix).Tnmtype
             Case 1
                 Lin1(id).Height = Lin1(id).Height - MSz(ix).Δh * OneKeisen
@@ -1682,7 +1682,7 @@ NxLin:
 
         Next
         ReDim Preserve Lin1(c1 + sLen + 3)
-        For x = c1 + 1 To sLen
+        For x = c1 + 1 To c1 + sLen + 3
             Lin1(x).Visible = "2"
         Next
         Exit Sub
