@@ -234,7 +234,7 @@ Module Module7
             ' frame at 300 with width 200. Kinds not listed get no frame and no SeiretuSet call.
             Select Case grup(i).kind
                 Case "GW"
-                    Unt(i).LEFT = IIf(wk(p).Left_X < 0, wk(p).Left_X + wk(p).Width, wk(p).Left_X)
+                    Unt(i).LEFT = IIf(wk(p).Width < 0, wk(p).Left_X + wk(p).Width, wk(p).Left_X)
                     Unt(i).Top = IIf(wk(p).Height < 0, wk(p).Top + wk(p).Height, wk(p).Top)
                     Unt(i).Width = System.Math.Abs(wk(p).Width)
                     Unt(i).Height = System.Math.Abs(wk(p).Height)
@@ -326,7 +326,7 @@ Module Module7
 			Case 6
 				Tobj.Height = Tobj.Height + h
 				Tobj.Left = act.x
-				Tobj.Width = Tobj.Width + w
+				Tobj.Width = Tobj.Width - w
 			Case 7
 				Tobj.Top = act.y
 				Tobj.Height = Tobj.Height - h
@@ -361,21 +361,21 @@ Module Module7
 					Case "TV"
 						txt(i).Visible = IIf(wk(p).kekka <> 0, "0", "1")
 					Case "TP"
-						Select Case wk(ix).kekka
+						Select Case wk(p).kekka
 							Case -1, 0
 								txt(i).Visible = IIf(wk(p).kekka = -1, "0", "1")
 							Case Else
 								txt(i).Visible = IIf(Mid(Str, 4, 1) = "1", "0", "1")
 						End Select
 					Case "TD"
-						Select Case wk(ix).kekka
+						Select Case wk(p).kekka
 							Case -1, 0
 								txt(i).Visible = IIf(wk(p).kekka = -1, "0", "1")
 							Case Else
 								txt(i).Visible = IIf(Mid(Str, 5, 1) = "1", "0", "1")
 						End Select
 					Case "TK"
-						Select Case wk(ix).kekka
+						Select Case wk(p).kekka
 							Case -1, 0
 								txt(i).Visible = IIf(wk(p).kekka = -1, "0", "1")
 							Case Else
@@ -495,7 +495,7 @@ Module Module7
 				
             Case "P "
                 For i = 1 To admin.Pdcnt
-                    If picdt(i).Page = pg And Left(picdt(i).kind, 1) = kind Then
+                    If picdt(i).Page = pg And Left(picdt(i).kind, 1) = Left(kind, 1) Then
                         画像有無 = True
                         Exit For
                     End If
