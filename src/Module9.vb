@@ -269,7 +269,7 @@ Module Module9
 					End If
 					If Www > WW(0) Then WW(0) = IIf(SyoRyaku = "", 0, Www)
 				Else
-					If wk(ix).Tnmtype = "1" And wk(ix).kind <> "1" And (wk(ix).Tnmtype = "1" And wk(ix).kind = "1" And wk(ix).cnt > 4) Then
+					If wk(ix).Tnmtype = "1" And wk(ix).kind <> "1" Or (wk(ix).Tnmtype = "1" And wk(ix).kind = "1" And wk(ix).cnt > 4) Then
 						mojisuu = Len(SyoRyaku)
 						Www = (uh * mojisuu) + (uh * wrt * (mojisuu - 1))
 					Else
@@ -481,7 +481,7 @@ Module Module9
 		
 		Dim m2, max, i As Short
 		Dim sf As System.Drawing.StringFormat
-		Dim wfnt As System.Drawing.Font
+		Dim wfnt, tfnt As System.Drawing.Font
 		
 		sf = New StringFormat()
 		wfnt = New System.Drawing.Font("Arial", 9)
@@ -492,11 +492,13 @@ Module Module9
 		' count of cnt fits in w, then the largest size not above that whose glyph height fits in
 		' h. If nothing fits, the size stays 10.
 		For max = 10 To 1 Step -1
-			wfnt = New System.Drawing.Font(wfnt.Name, max, wfnt.Style)
-			If w > Size_Width(gobj, "a", wfnt, sf) * Len(CStr(wk(ix).cnt)) Then
+			If Not tfnt Is Nothing Then tfnt.Dispose()
+			tfnt = New System.Drawing.Font(wfnt.Name, max, wfnt.Style)
+			If w > Size_Width(gobj, "a", tfnt, sf) * Len(CStr(wk(ix).cnt)) Then
 				For i = max To 1 Step -1
-					wfnt = New System.Drawing.Font(wfnt.Name, i, wfnt.Style)
-					If h > Size_Height(gobj, "a", wfnt, sf) Then
+					tfnt.Dispose()
+					tfnt = New System.Drawing.Font(wfnt.Name, i, wfnt.Style)
+					If h > Size_Height(gobj, "a", tfnt, sf) Then
 						No_FontSz = i
 						GoTo Found
 					End If
@@ -505,6 +507,7 @@ Module Module9
 		Next 
 Found:
 		sf.Dispose()
+		If Not tfnt Is Nothing Then tfnt.Dispose()
 		wfnt.Dispose()
 	End Function
 	
@@ -975,6 +978,7 @@ Found:
 		Call 枠座標_Move1(Txt1, admin.Tcnt(1), ix, Δx, Δy)
 		Call 枠座標_Move1(Txt2, admin.Tcnt(2), ix, Δx, Δy)
 		Call 枠座標_Move1(Txt3, admin.Tcnt(3), ix, Δx, Δy)
+		Call 枠座標_Move1(Txt4, admin.Tcnt(4), ix, Δx, Δy)
 		Call 枠座標_Move1(Txt5, admin.Tcnt(5), ix, Δx, Δy)
 		Call 枠座標_Move1(Txt6, admin.Tcnt(6), ix, Δx, Δy)
 		Call 枠座標_Move1(Txt7, admin.Tcnt(7), ix, Δx, Δy)
@@ -1537,7 +1541,7 @@ Found:
 							m = m + 1
 							' An empty number text is filled with a running count over the range
 							' and written back into Txt1.
-							If Txt1(n).Text = "" Then Txt1(n).Text = CStr(wk(wx).SNo + m - 1)
+							If Txt1(n).Text = "" Then Txt1(n).Text = CStr(wk(sp).SNo + m - 1)
 							NI(wn) = Txt1(n).Text
 							PI(wn) = Txt1(n).Fontp
 							If Txt1(n).regp <> 0 Then rg(wn) = Txt1(n).regp
@@ -1668,7 +1672,7 @@ Found:
 		ReDim Preserve Txt1(gt + wn)
 		
 		' "2" marks a free slot; every lookup in this module skips Visible "2".
-		For n = gt + 1 To wn
+		For n = gt + 1 To gt + wn
 			Txt1(n).Visible = "2"
 		Next 
 	End Sub
@@ -2226,7 +2230,7 @@ Found:
 				.kind = "NS"
 				.Page = wk(ix).Page
 				.Wx = ix
-				.Text = NS(wx3)
+				.Text = Syozoku_Set(NS(wx3))
 				If wk(ix).No_haiti = "0" Then
 					.Left_X = Zx - MSz(ix).Allwid / 2 + (IIf(wk(ix).XNoPrv, MSz(ix).Mwid(1) + wk(ix).ΔName, 0)) + (IIf(MSz(ix).Mwid(2) <> 0, MSz(ix).Mwid(2) + wk(ix).ΔName, 0))
 				Else
@@ -2307,7 +2311,8 @@ Found:
 			Case "1"
 				For f = 2 To wk(ix).Fight + 1
 					If y >= LeftS(1, f, 1, ix) And y <= LeftS(1, f - 1, 1, ix) + 200 Then
-						' k is used as the first row without being set in this branch.
+						' The scan starts at the first row of the block.
+						k = 1
 						wn = k
 						p3 = k + blk(ix, 1, 1).gyo - 1
 						For rw = wn To p3
