@@ -152,7 +152,7 @@ Module ModuleA
                             End If
                         Next y
                         If j <> 0 Then
-                            For y = rdp To cc(i).e
+                            For y = rdp To cc(i).e - 1
                                 If order_tmp(y) + 1 = order_tmp(y + 1) Or order_tmp(y) = order_tmp(y + 1) + 1 Then
                                     Call swap(order_tmp(y), order_tmp(j))
                                     Call swap(order_tmp(y + 1), order_tmp(j + 1))
