@@ -589,7 +589,7 @@ E_Cancel:
                         End If
                     Case Else
                         Select Case (ket)
-                            Case 11, 12 '現在時刻・試合進行表
+                            Case 6, 11, 12, 13 '試合番号・現在時刻・試合進行表・分割日付
                                 For TempTxt = 1 To cnt
                                     If txt(TempTxt).Wx = ix And txt(TempTxt).kind = kind Then
                                         txt(TempTxt).Fontp = NewFp
@@ -656,7 +656,7 @@ E_Cancel:
                         End If
                     Case Else
                         Select Case (ket)
-                            Case 11, 12 '現在時刻・試合進行表
+                            Case 6, 11, 12, 13 '試合番号・現在時刻・試合進行表・分割日付
                                 For TempTxt = 1 To cnt
                                     If txt(TempTxt).kind = kind Then
                                         txt(TempTxt).Fontp = NewFp
@@ -760,9 +760,10 @@ E_Cancel:
         Dim r As Single = 1
 
         ' Bold without strikeout widens by 1.2. Bold with strikeout, or neither bold nor
-        ' strikeout, widens by 1.05.
+        ' strikeout, widens by 1.05. Strikeout without bold keeps 1.
         r = Switch(BFont(txt.Fontp).FontBold And (BFont(txt.Fontp).FontStrikeThru = False), 1.2, _
-            BFont(txt.Fontp).FontBold Or (BFont(txt.Fontp).FontStrikeThru = False), 1.05)
+            BFont(txt.Fontp).FontBold Or (BFont(txt.Fontp).FontStrikeThru = False), 1.05, _
+            True, r)
 
         TxtHabaRate = r
 		
@@ -829,14 +830,15 @@ E_Cancel:
             ' Sizes are tried from the current size down to 1, and the first one that fits is
             ' returned. If none fits, the starting size is returned.
             For j = fsize To 1 Step -1
-                Fnt2 = New Font(TmpFont.FontFamily, j)
+                Fnt2 = New Font(TmpFont.FontFamily, j * TwipsPerPixelX, TmpFont.Style)
                 ' One full-width sample character is measured. It is multiplied by l characters
                 ' across and r lines down.
-                TmpWhk = Size_Width(gobj, "織", TmpFont, TmpSfmt) * l
-                TmpHk = Size_Height(gobj, "織", TmpFont, TmpSfmt) * r
+                TmpWhk = Size_Width(gobj, "織", Fnt2, TmpSfmt) * l
+                TmpHk = Size_Height(gobj, "織", Fnt2, TmpSfmt) * r
                 If (TmpHh >= TmpWhk) And (TmpWhj >= TmpHk) Then
                     最適フォント取得 = j
-                    Exit Function
+                    Fnt2.Dispose()
+                    Exit For
                 End If
                 Fnt2.Dispose()
             Next j
@@ -845,13 +847,15 @@ E_Cancel:
             TmpHh = wk(sp).Height * 2 / 3
             TmpWhj = wk(sp).Width / maxgyo(sp)
             For j = fsize To 1 Step -1
-                Fnt2 = New Font(TmpFont.FontFamily, j)
-                TmpWhk = Size_Width(gobj, "織", TmpFont, TmpSfmt) * l
-                TmpHk = Size_Height(gobj, "織", TmpFont, TmpSfmt) * r
+                Fnt2 = New Font(TmpFont.FontFamily, j * TwipsPerPixelX, TmpFont.Style)
+                TmpWhk = Size_Width(gobj, "織", Fnt2, TmpSfmt) * l
+                TmpHk = Size_Height(gobj, "織", Fnt2, TmpSfmt) * r
                 If (TmpHh >= TmpWhk) And (TmpWhj >= TmpHk) Then
                     最適フォント取得 = j
-                    Exit Function
+                    Fnt2.Dispose()
+                    Exit For
                 End If
+                Fnt2.Dispose()
             Next j
         End If
 
