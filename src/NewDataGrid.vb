@@ -13,7 +13,7 @@ Public Class NewDataGrid
         ' Enter without Ctrl or Alt while a cell is being edited moves like Tab instead of down.
         ' Returning True consumes the key.
         If (keyData And Keys.KeyCode) = Keys.Return AndAlso (keyData And (Keys.Control Or Keys.Alt)) = Keys.None Then
-            Dim handled As Boolean = ProcessTabKey(CType(CInt(Not ((keyData And Keys.Shift) = Keys.Shift)), Keys))
+            Dim handled As Boolean = ProcessTabKey(Keys.Tab Or (keyData And Keys.Shift))
             If Not handled Then
                 ' When the grid cannot move, a Tab keystroke is sent instead.
                 SendKeys.Send("{TAB}")
@@ -31,7 +31,7 @@ Public Class NewDataGrid
         ' Handles Enter when no cell is being edited. KeyCode ignores modifiers, so Ctrl+Enter and
         ' Alt+Enter move here too.
         If (e.KeyCode = Keys.Return) Then
-            Dim handled As Boolean = ProcessTabKey(CType(CInt(Not ((e.KeyData And Keys.Shift) = Keys.Shift)), Keys))
+            Dim handled As Boolean = ProcessTabKey(Keys.Tab Or (e.KeyData And Keys.Shift))
             If Not handled Then
                 SendKeys.Send("{TAB}")
             End If
