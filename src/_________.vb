@@ -70,6 +70,7 @@ Module 勝ち上りチーム処理
         Next j
 
         If Sno = n Then
+            sf.Dispose()
             Exit Sub
         End If
 
@@ -153,6 +154,7 @@ Module 勝ち上りチーム処理
 
         Next j
 
+        f1.Dispose()
         sf.Dispose()
     End Sub
 
@@ -171,7 +173,7 @@ Module 勝ち上りチーム処理
                     Case 1
                         If Txt4(i).SNo = 1 Then Txt4(i).Visible = "0"
                     Case 9
-                        If Txt4(i).Ft = wk(kno).Fight Then Txt4(i).Visible = "0"
+                        If (wk(kno).Tnmtype <> "3" And Txt4(i).Ft = wk(kno).Fight) Or (wk(kno).Tnmtype = "3" And Txt4(i).Ft = wk(kno).Fight - 1) Then Txt4(i).Visible = "0"
                 End Select
 
             End If
