@@ -51,7 +51,7 @@ Module プリンターの用紙サイズ変更
     ''' </summary>
     Declare Auto Function OpenPrinter Lib "winspool.drv" Alias "OpenPrinterA" _
     (<MarshalAs(UnmanagedType.LPStr)> ByVal pPrinterName As String, ByRef phPrinter As Integer,
-    ByVal pDefault As PRINTER_DEFAULTS) As Integer
+    ByRef pDefault As PRINTER_DEFAULTS) As Integer
 
     Declare Auto Function GetForm Lib "winspool.drv" Alias "GetFormA" (ByVal hPrinter As System.IntPtr,
 <MarshalAs(UnmanagedType.LPStr)> ByVal pFormName As String, ByVal Level As Integer, ByRef pForm As Byte, ByVal cbBuf As Integer, ByRef pcbNeeded As Integer) As Integer
@@ -96,7 +96,7 @@ Module プリンターの用紙サイズ変更
         '取得したプリンター名を使用し、プリンターのオープン
         '戻り値(hPrinter)は次の操作のために使用できます
         prd.DesiredAccess = PRINTER_ALL_ACCESS
-        If Not OpenPrinter(NAME, hPrinter, prd) Then
+        If OpenPrinter(NAME, hPrinter, prd) = 0 Then
             Exit Sub
         End If
 
@@ -125,21 +125,21 @@ Module プリンターの用紙サイズ変更
         bufMax = CInt(PrintBufLen.ToString()) - 1
         ReDim Buf(bufMax)
         '指定した用紙名が登録されているか確認します。
-        GetForm(hPrinter, pText, sizeNum, hPrinterMemory, PrintBufLen, PrintBufLen)
+        GetForm(hPrinter, pText, sizeNum, Buf(0), PrintBufLen, PrintBufLen)
         If PrintBufLen <= 0 Then
             GoTo NextStep
         End If
 
-        PrintBufPtr = AllocHGlobal(20)  '20はバイト
+        MoveMemory(fi, Buf(0), Len(fi))
+        PrintBufPtr = StringToHGlobalAnsi(pText)
         Dim Lng = PrintBufPtr.ToInt32() 'Pointer
         fi.pName = Lng
 
-        MoveMemory(fi, Buf(0), Len(fi))
-        ' Values are divided by 1440, multiplied by 100 and truncated: 11906 gives 826.
-        fi.Size.cx = Math.Floor(pdf.Width / 1440 * 100)
-        fi.Size.cy = Math.Floor(pdf.Height / 1440 * 100)
-        fi.ImageableArea.left = Math.Floor(pdf.yohaku(0) / 1440 * 100)
-        fi.ImageableArea.top = Math.Floor(pdf.yohaku(2) / 1440 * 100)
+        ' Values are divided by 1440, multiplied by 25400 and truncated: 11906 gives 210008.
+        fi.Size.cx = Math.Floor(pdf.Width / 1440 * 25400)
+        fi.Size.cy = Math.Floor(pdf.Height / 1440 * 25400)
+        fi.ImageableArea.left = Math.Floor(pdf.yohaku(0) / 1440 * 25400)
+        fi.ImageableArea.top = Math.Floor(pdf.yohaku(2) / 1440 * 25400)
         ' The same margin is taken off both sides: yohaku(0) for left and right, yohaku(2) for top
         ' and bottom. With cx 1000 and left 50, right becomes 950.
         fi.ImageableArea.right = fi.Size.cx - fi.ImageableArea.left
@@ -152,6 +152,7 @@ Module プリンターの用紙サイズ変更
 NextStep:
         ' Both the skip path and the update path end here, so the handle from OpenPrinter is
         ' closed on either one.
+        FreeHGlobal(hPrinterMemory)
         lret = ClosePrinter(hPrinter)
 
     End Sub
