@@ -72,6 +72,8 @@ Module Module22
 				RemoveWaku(CStr(sqx), 0, "")
 				Call Lin_Txt_Index()
 				Call ページ内の枠高さ調整(i, 0, "2")
+				ob.Dispose()
+				bpc.Dispose()
 				Exit Sub
 			End If
 		End If
@@ -98,7 +100,7 @@ Module Module22
 			m = True
 			' The target page already holds non-empty brackets, so every other bracket from that
 			' page onward moves down one page.
-			If 枠カウント(i, m) > 0 Then '予選問題がある場合
+			If 枠カウント(i, m) - IIf(wk(ix).Page = i And wk(ix).Visible = "0" And wk(ix).cnt <> 0, 1, 0) > 0 Then '予選問題がある場合
 				For p = 1 To admin.wkcnt
 					If p <> ix Then
 						If wk(p).Page >= i Then
@@ -116,7 +118,7 @@ Module Module22
 			wwwW = wk(ix).Height + 150
 			Call ページ内の枠高さ調整(wk(sp).Page, wwwW, "1")
 			
-		ElseIf wk(ix).Page = wk(sp).Page And wk(ix).Page <> wk(sp).Page Then 
+		ElseIf wk(ix).Page <> wk(sp).Page Then 
 			
 			Call ページ内の枠高さ調整(wk(sp).Page, wwwW, "2")
 		End If
@@ -138,6 +140,8 @@ Module Module22
 		
 		
 		Call Finalへの対応変換(ix)
+		ob.Dispose()
+		bpc.Dispose()
 		
 		Call Lin_Txt_Index()
 		
@@ -199,6 +203,8 @@ Module Module22
 		決勝タイトル描画(bix, ob)
 		
 		決勝データセット(bix, vtmp)
+		ob.Dispose()
+		bmp1.Dispose()
 		
 		Call Txt_index()
 		
@@ -272,6 +278,8 @@ Module Module22
 		決勝タイトル描画(wi1, ob)
 		
 		決勝データセット(wi1, bb)
+		ob.Dispose()
+		bpc.Dispose()
 		
 		Call Txt_index()
 		Call Lin_index()
@@ -643,7 +651,7 @@ Module Module22
 					Case Else  ' 縦
 						決勝高さ取得 = IIf(余白枠.Height < 4000, 余白枠.Height, 4000)
 				End Select
-			Case Is >= 32
+			Case Is > 16
 				Select Case wk(ix).Tnmtype
 					Case "1"
 						決勝高さ取得 = IIf(余白枠.Height < 4600, 余白枠.Height, 4600)
@@ -857,6 +865,7 @@ Module Module22
 		Dim YNo() As String
 		Dim g1, g2, Wx As Short
 		Dim se1, se2 As Short
+		Dim sn1, sn2 As String
 		
 		ii = Fx - 1
 		Dim YYNo As Short
@@ -914,13 +923,13 @@ Module Module22
 			For k = 1 To wk(oix).cnt
 				g2 = rtx(k, m, oix)
 				If g2 <> 0 Then
-					se1 = Txt1(tx(1, k, oix)).Text
+					sn1 = Txt1(tx(1, k, oix)).Text
 					' Results are matched by entrant name text, and the first preliminary slot
 					' with equal text wins. GoTo leaves both search loops at once.
 					For g3 = s2 To s3
 						For g1 = 1 To wk(g3).cnt
-							se2 = Txt1(tx(1, g1, g3)).Text
-							If se2 = se1 Then
+							sn2 = Txt1(tx(1, g1, g3)).Text
+							If sn2 = sn1 Then
 								YNo2 = m + ii
 								rt(g2).Wx = g3
 								rt(g2).No = g1
@@ -1107,6 +1116,7 @@ Bc_EX:
 		Dim s1 As Short
 		Dim s2 As Short
 		Dim tmp3 As String
+		Dim sn1, sn2 As String
 		
 		Dim pv1, pv2 As Short
 		Dim d4 As Short
@@ -1200,9 +1210,9 @@ Bc_EX:
 						n = m + Ft3
 						YNo2 = rtx(i, n, p)
 						If YNo2 <> 0 Then
-							s1 = Txt1(tx(1, i, p)).Text '移動先
-							s2 = Txt1(tx(1, k, bix)).Text
-							If s1 = s2 Then
+							sn1 = Txt1(tx(1, i, p)).Text '移動先
+							sn2 = Txt1(tx(1, k, bix)).Text
+							If sn1 = sn2 Then
 								rt(YNo2).Wx = bix
 								rt(YNo2).No = k
 								rt(YNo2).Ft = m
@@ -1252,7 +1262,7 @@ Bc_EX:
 
             Txt1(tx(2, n1, w1)).Text = Txt1(tx(2, n2, w2)).Text  'チェック状態
 
-            Txt1(tx(3, n1, w1)).Text = IIf(wk(w2).SyozokuVis = "1", nxy, "") '所属付
+            Txt1(tx(3, n1, w1)).Text = IIf(wk(w1).SyozokuVis = "1", nxy, "") '所属付
         End With
         Txt1(tx(4, n1, w1)).Text = Txt1(tx(4, n2, w2)).Text  '所属
 
@@ -1327,9 +1337,9 @@ Bc_EX:
 				se2 = Lx(yv1(1), yv1(2), g2, yv1(0))
 				se1 = Lx(ywv(1), ywv(2), g2, ywv(0))
 				If se2 <> 0 Then
-					Lin(se2).Wx = yv1(0)
-					Lin(se2).No = yv1(1)
-					Lin(se2).Ft = yv1(2)
+					Lin(se2).Wx = ywv(0)
+					Lin(se2).No = ywv(1)
+					Lin(se2).Ft = ywv(2)
 					If se1 <> 0 Then
 						Lin(se2).VicterL = Lin(se1).VicterL
 						Lin(se2).LineP = Lin(se1).LineP
@@ -1390,6 +1400,7 @@ Bc_EX:
 		Txt6(k).Top = wk(bix).Top - Txt6(k).Height
 		Txt6(k).pos = "1"
 		sf.Dispose()
+		Fontp1.Dispose()
 		
 	End Sub
 	
