@@ -631,6 +631,11 @@ Module Module17
                 tmpCaption(i) = tmpCaption(i + 1)
             Next
         End If
+        ' Later positions are discarded, and the slot chosen is one that no earlier position maps.
+        Array.Clear(tmpix, tmpNo + 1, 8 - tmpNo)
+        Do While Array.IndexOf(tmpix, tmpixc, 1, tmpNo - 1) >= 0
+            tmpixc = tmpixc Mod 8 + 1
+        Loop
         tmpix(tmpNo) = tmpixc
         tmpCaption(tmpNo) = Backcomment
 
