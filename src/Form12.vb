@@ -446,6 +446,7 @@ Friend Class Form12
 		' Stored only after an export ran, so a rejected range is not kept.
 		Sv.Range2 = TxtRange.Text
 PEnd:
+		Call ExcelClose()
 		Me.Enabled = True
 	End Sub
 	Private Function RangeCHK(ByRef TopRow As Short) As Boolean
