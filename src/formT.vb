@@ -149,6 +149,7 @@ L0:
         pn1 = New Pen(System.Drawing.ColorTranslator.FromWin32(tmp1.ForeColor), CSng(tmp1.BorderWidth))
         If tmp1.LineKind = 0 Then pn1.DashStyle = Drawing2D.DashStyle.Solid Else pn1.DashStyle = Drawing2D.DashStyle.Dot
         cv1.DrawLine(pn1, 20, 17, 60, 17)
+        If LPic1.Image IsNot Nothing Then LPic1.Image.Dispose()
         LPic1.Image = Bmp1
         pn1.Dispose()
         cv1.Dispose()
