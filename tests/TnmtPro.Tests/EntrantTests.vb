@@ -101,6 +101,23 @@ Public Class EntrantTests
     End Sub
 
     <Fact>
+    Public Sub P1_最後の行の入力も一手_戻した後の入力でやり直しは消える()
+        新規()
+        Dim f As Form7 = 一覧({"山田", "佐藤"})
+        For Each r As Integer In {2, 1}
+            クリック(r, 2, MouseButtons.Left)
+            f.NameGrid.Rows(r).Cells(2).Value = "鈴木"
+        Next
+        f.CmdUndo.PerformClick()
+        f.CmdUndo.PerformClick()
+        Assert.Equal("山田,佐藤", 列(2))
+        クリック(1, 2, MouseButtons.Left)
+        f.NameGrid.Rows(1).Cells(2).Value = "田中"
+        Assert.False(f.CmdRedo.Enabled)
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub P1_CSVに見出しと改行入りの値を引用符で書く()
         新規()
         Dim f As Form7 = 一覧({"山田", "佐藤"}, {"A高", ""})
@@ -225,6 +242,7 @@ Public Class EntrantTests
         Assert.Equal(",東高,東高,東高,西高", 列(3))
         f3.Close()
         Dim fo As FormO = Global.TnmtPro.exe.My.MyProject.Forms.FormO
+        f.NameGrid.Rows(5).Cells(4).Value = 3
         f.CmdSheed.PerformClick()
         Assert.False(f.Enabled)
         ' a click on the 選手名 header sorts the left list, a second one the other way round
@@ -235,8 +253,10 @@ Public Class EntrantTests
         For Each r As Integer In {3, 4}
             イベント(fo, "GridView1_CellMouseDoubleClick", New DataGridViewCellMouseEventArgs(2, r, 0, 0, New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0)))
         Next
+        ' e's seed from the list moves over with the seed button, after those already there
+        fo.CmdSheedSet.PerformClick()
         fo.CmdSheedUpdt.PerformClick()
-        Assert.Equal("2,,1,,", 列(4))
+        Assert.Equal("2,,1,,3", 列(4))
         Assert.True(f.Enabled)
         f.Close()
     End Sub

@@ -94,6 +94,10 @@ Public Class MainWindowTests
         Assert.Equal(Not 字消, 画面.棄権者の字消.Checked)
         Assert.True(画面.Rate(Array.IndexOf(Rates, CShort(100))).Checked)
         Assert.False(画面.Rate(Array.IndexOf(Rates, CShort(50))).Checked)
+        ' a new step after two undos leaves nothing to redo
+        画面.CmdUndo.PerformClick()
+        画面.棄権者の字消.PerformClick()
+        Assert.False(画面.CmdRedo.Enabled)
     End Sub
 
     <Fact>

@@ -111,5 +111,10 @@ Public Class RuleTests
         Assert.Equal(CShort(4), admin.ecnt)
         Assert.Equal("B", et(2).Name)
         Assert.Equal(CShort(2), et(4).Wx)
+        ' an entry of a later page stays when the page count is unchanged (ee = ep)
+        ReDim et(1)
+        et(1).Wx = 3 : et(1).Name = "D"
+        wEt2Et(wEtx, 2, 2, 2)
+        Assert.Equal("D", et(1).Name)
     End Sub
 End Class
