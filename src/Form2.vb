@@ -852,9 +852,6 @@ Friend Class Form2
     End Sub
     Private Sub CmbPair_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmbPair.SelectedIndexChanged
         On Error Resume Next
-        RemoveHandler CmbPage.SelectedIndexChanged, AddressOf CmbPage_SelectedIndexChanged
-        ' CmbPage's handler stays off while PageSet changes its text, so the page recalculation
-        ' does not run a second time.
         wtmp.Paircnt = CmbPair.Text
         If vtmp.Paircnt <> wtmp.Paircnt Then
             PageSet()
@@ -862,7 +859,6 @@ Friend Class Form2
             行数セット()
         End If
         CmdGyosu.Enabled = IsNumeric(TxtEntry.Text)
-        AddHandler CmbPage.SelectedIndexChanged, AddressOf CmbPage_SelectedIndexChanged
     End Sub
     Private Function 行数セット() As Boolean
         On Error Resume Next
@@ -889,7 +885,9 @@ Friend Class Form2
 
         On Error Resume Next
         If TxtEntry.Text = "" Then Exit Sub
-        RemoveHandler CmbPair.SelectedIndexChanged, AddressOf CmbPage_SelectedIndexChanged
+        ' CmbPage's handler stays off while its text is changed here, so the page recalculation
+        ' does not run a second time.
+        RemoveHandler CmbPage.SelectedIndexChanged, AddressOf CmbPage_SelectedIndexChanged
         Dim pg, sg As Short
         Dim sdpGP As Short
         Dim ii As Short
@@ -922,7 +920,7 @@ Friend Class Form2
                 Exit For
             End If
         Next ii
-        AddHandler CmbPair.SelectedIndexChanged, AddressOf CmbPage_SelectedIndexChanged
+        AddHandler CmbPage.SelectedIndexChanged, AddressOf CmbPage_SelectedIndexChanged
         If Not OptNew(0).Checked Then CmbPage.Focus()
     End Sub
     Private Function EntryCheck() As Boolean

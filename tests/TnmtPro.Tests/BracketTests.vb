@@ -117,6 +117,23 @@ Public Class BracketTests
     End Sub
 
     <Fact>
+    Public Sub B1_断られたページ数はペア数を戻しても言い直さない()
+        新規().Cmd基本.PerformClick()
+        Dim f2 As Form2 = Global.TnmtPro.exe.My.MyProject.Forms.Form2
+        f2.TxtEntry.Text = 8
+        イベント(f2, "TxtEntry_Leave")
+        f2._Optype_3.Checked = True
+        操作(f2, "Optype_MouseUp", f2._Optype_3, New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
+        f2.CmbPair.Text = "2"
+        応答()
+        f2.CmbPage.Text = "8"
+        f2.CmbPair.Text = "1"
+        Assert.Equal({"エントリー数に対するページ数がおかしいです"}, 見た画面)
+        Assert.Equal(CShort(1), wtmp.AllPg)
+        f2.Close()
+    End Sub
+
+    <Fact>
     Public Sub B2_決勝枠の型_決定戦追加_枠追加()
         組合せ作成(100)
         ix = 3 : NowPage = wk(3).Page
