@@ -560,7 +560,7 @@ PEnd:
 					If UBound(s2) > 0 Then
 						' The first line of the TO box is the match number; the rest is left for
 						' time and venue.
-						s1 = Replace(Txt3(Ix3(ZZ, Ft, ix)).Text, s2(0), "")
+						s1 = Replace(Txt3(Ix3(ZZ, Ft, ix)).Text, s2(0), "", 1, 1)
 						Call 試合進行セット(s1, ZZ)
 					End If
 				End If
@@ -628,7 +628,7 @@ NEX_LP:
 					s2 = Split(Txt3(Ix3(ZZ, Ft, ix)).Text, vbLf)
 					ANo(ZZ) = s2(0)
 					If UBound(s2) > 0 Then
-						s1 = Replace(Txt3(Ix3(ZZ, Ft, ix)).Text, s2(0), "")
+						s1 = Replace(Txt3(Ix3(ZZ, Ft, ix)).Text, s2(0), "", 1, 1)
 						Call 試合進行セット(s1, ZZ)
 					End If
 				End If
@@ -697,7 +697,7 @@ NEX_LL:
 					s3 = Split(Txt3(Ix3(ZZO, Ft, ix)).Text, vbLf)
 					ANo(ZZO) = s3(0)
 					If UBound(s3) > 0 Then
-						s = Replace(Txt3(Ix3(ZZO, Ft, ix)).Text, s3(0), "")
+						s = Replace(Txt3(Ix3(ZZO, Ft, ix)).Text, s3(0), "", 1, 1)
 						Call 試合進行セット(s, ZZO)
 					End If
 				End If
@@ -776,7 +776,7 @@ NEX_LL:
 						s3 = Split(Txt3(Ix3(ZZO, Ft, ix)).Text, vbLf)
 						ANo(ZZO) = s3(0)
 						If UBound(s3) > 0 Then
-							s = Replace(Txt3(Ix3(ZZO, Ft, ix)).Text, s3(0), "")
+							s = Replace(Txt3(Ix3(ZZO, Ft, ix)).Text, s3(0), "", 1, 1)
 							Call 試合進行セット(s, ZZO)
 						End If
 					End If

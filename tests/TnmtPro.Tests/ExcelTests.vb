@@ -92,6 +92,23 @@ Public Class ExcelTests
             Assert.Equal(XLBorderStyleValues.Dashed, ws.Cell("B6").Style.Border.TopBorder)
             Assert.Equal("", ws.Cell("B6").GetString())
         End Using
+        ' a time and a venue written under match number 1 keep their own 1s
+        f.試合番号設定.PerformClick()
+        Global.TnmtPro.exe.My.MyProject.Forms.FormX.CmdOK.PerformClick()
+        Txt3(Array.FindIndex(Txt3, Function(t) t.kind = "TO" And t.Visible = "0" And t.Text = "1")).Text = "1" & vbLf & "10:15" & vbLf & "第1会場"
+        fm = Global.TnmtPro.exe.My.MyProject.Forms.Form12
+        f.対戦一覧出力.PerformClick()
+        Try
+            fm.TxtPath.Text = d & "一覧.xlsm"
+            fm.TxtRange.Text = "B3:L3"
+            fm.CmdOK.PerformClick()
+        Finally
+            fm.Close()
+        End Try
+        Using wb As New XLWorkbook(d & "大会_対戦一覧.xlsx")
+            Assert.Equal("10:15", wb.Worksheet(1).Cell("K3").GetString())
+            Assert.Equal("第1会場", wb.Worksheet(1).Cell("L3").GetString())
+        End Using
     End Sub
 
     <Fact>
