@@ -265,6 +265,7 @@ EndSub:
         Me.Frame2.Visible = False
         Me.CmdSelect.Enabled = True
         Me.CmdRelease.Enabled = True
+        Me.Frame3.Enabled = True
     End Sub
 
     Private Sub CmdDel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmdDel.Click
@@ -398,9 +399,11 @@ ErrL:
         Me.Frame2.Visible = False
         Me.CmdSelect.Enabled = True
         Me.CmdRelease.Enabled = True
+        Me.Frame3.Enabled = True
     End Sub
 
     Private Sub CmdSave_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmdSave.Click
+        On Error Resume Next
         Dim i, ix As Short
         Dim str As String = ""
         For ix = 1 To 3
@@ -595,10 +598,10 @@ ErrL:
         Select Case Button
             Case 1
                 '選んだ場所の文字のあるなし
-                If List1(ix).SelectedItem <> "" Then
+                If List1(ix).IndexFromPoint(eventArgs.X, eventArgs.Y) <> ListBox.NoMatches Then
                     List1_Index = ix
                     List1_itemIndex = CShort(List1(List1_Index).IndexFromPoint(eventArgs.X, eventArgs.Y))
-                    List1(ix).DoDragDrop(List1(ix).SelectedItem, System.Windows.Forms.DragDropEffects.All)
+                    List1(ix).DoDragDrop(List1(ix).Items(List1_itemIndex), System.Windows.Forms.DragDropEffects.All)
                     Call DragOK()
                 End If
             Case 2

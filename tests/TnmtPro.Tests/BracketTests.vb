@@ -386,6 +386,17 @@ Public Class BracketTests
         fl._List1_1.SetSelected(1, True) : fl._List1_1.SetSelected(2, True)
         応答("Yes") : fl.CmdDel.PerformClick()
         Assert.Equal({"a", "d"}, fl._List1_1.Items.Cast(Of Object).Select(Function(o) o.ToString()).ToArray())
+        ' the file panel closed by cancelling its dialog gives the alignment choices back
+        fl.CmdOpen.PerformClick()
+        応答()
+        fl.CmdFileOpen.PerformClick()
+        Assert.True(fl.Frame3.Enabled)
+        ' a save that cannot be written (its .txt name is a folder) says so
+        Dim 保存先 As String = IO.Path.Combine(IO.Path.GetTempPath(), "B8単語")
+        IO.Directory.CreateDirectory(保存先 & ".txt")
+        応答(保存先 & ".dat")
+        fl.CmdSave.PerformClick()
+        Assert.EndsWith("保存できませんでした", 見た画面.Last())
         fl.Close()
 
         画面.試合番号設定.PerformClick()
