@@ -1337,9 +1337,9 @@ ByVal eventArgs As System.EventArgs)
             RowNo = CShort(MGyo.Text)
 
             ' The valid heading row range is 1 to RowCount-1; with 10 preview rows that is 1 to 9.
-            ' A cleared box leaves RowNo at 0, so it is reported as out of range and the text is
-            ' restored.
-            If RowNo > sotionTotal Or RowNo <= 0 Then
+            ' While the heading box is ticked, a cleared box leaves RowNo at 0, so it is reported as
+            ' out of range and the text is restored. Unticked, the box holds "0" for no heading.
+            If Check1.Checked And (RowNo > sotionTotal Or RowNo <= 0) Then
                 MsgBox("見出し行の位置がデータ行の範囲外です")
                 ' Mono raises TextChanged again for an unchanged text, which would repeat the message.
                 If MGyo.Text <> OriginalText Then MGyo.Text = OriginalText

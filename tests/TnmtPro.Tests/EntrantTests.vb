@@ -285,14 +285,14 @@ Public Class EntrantTests
         Assert.Equal("A高,C" & vbLf & "高", 列(3))
         Assert.Equal(",2", 列(4))
         fr.Close()
-        ' no heading row: unticked, it says so no more than .NET would (twice), and the import
-        ' then takes record 1 as a player
+        ' no heading row: unticking is no out-of-range row, and the import then takes record 1 as
+        ' a player
         応答("Yes")
         F7.CmdDel.PerformClick()
         fr = 取込(csv)
         応答()
         fr.Check1.Checked = False
-        Assert.Equal(2, 見た画面.Count)
+        Assert.Empty(見た画面)
         GetType(FormR).GetMethod("TxtIX_DragDrop", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(fr, {fr._TxtIX_2, New DragEventArgs(New DataObject("2列目"), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)})
         fr.OK.PerformClick()
         Assert.Equal("名前,山田,佐藤,鈴木", 列(2))
