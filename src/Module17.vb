@@ -1266,7 +1266,7 @@ Module Module17
                     Dim seed_over As Boolean
                     tcnt = 0 : seed_over = False
                     For i = 1 To admin.Tcnt(2)
-                        Txt2(i).hand = 0
+                        If Txt2(i).Wx = wkRtc Then Txt2(i).hand = 0
                         If Txt2(i).Wx = wkRtc AndAlso Txt2(i).Visible <> "2" Then
                             If (wk(wkRtc).Tnmtype = "3" And Txt2(i).Ft = wk(wkRtc).Fight) Or _
                                 (wk(wkRtc).Tnmtype <> "3" And Txt2(i).Ft = wk(wkRtc).Fight + 1) Then

@@ -77,6 +77,24 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub M4_6_0以前の形式は枠ごとに優勝者名の手動フラグを決める()
+        ' a 両やぐら frame of 2 pairs whose second champion text was deleted, then its finals frame
+        新規().Cmd基本.PerformClick()
+        Dim f2 As Form2 = Global.TnmtPro.exe.My.MyProject.Forms.Form2
+        f2.TxtEntry.Text = 8
+        イベント(f2, "TxtEntry_Leave")
+        f2._Optype_3.Checked = True
+        f2.GetType().GetMethod("Optype_MouseUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f2, {f2._Optype_3, New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0)})
+        f2.CmbPair.Text = "2"
+        f2.CmdOK.PerformClick()
+        Txt2(2).Visible = "2"
+        Paper.read_Version = 600
+        過去修正()
+        Assert.Equal(1, Txt2(1).Wx)
+        Assert.Equal("1", Txt2(1).hand)
+    End Sub
+
+    <Fact>
     Public Sub M5_元に戻すとやり直し()
         組合せ作成(4)
         Assert.True(画面.CmdUndo.Enabled)
