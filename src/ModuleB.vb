@@ -173,7 +173,7 @@ Module ModuleB
             Case 9
                 SetFp = GetFirstFontP(Txt2, admin.Tcnt(2), "")
             Case 10
-                SetFp = GetFirstFontP(Txt8, admin.Tcnt(8), "")
+                SetFp = GetFirstFontP(Txt6, admin.Tcnt(6), "")
             Case 0
                 SetFp = GetFirstFontP(Txt9, admin.Tcnt(9), "")
             Case 11
