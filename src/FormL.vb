@@ -384,7 +384,9 @@ EndSub:
             GoTo ErrL
         End If
         Sv.Fdir(3) = CommonDialogOpen.FileName
-        Me.RTextBoxL.LoadFile(CommonDialogOpen.FileName, RichTextBoxStreamType.PlainText)
+        ' Mono's LoadFile reads plain text in the system encoding, ASCII here, which turns Japanese
+        ' words into "?"; CmdSave writes UTF-8.
+        Me.RTextBoxL.Text = System.IO.File.ReadAllText(CommonDialogOpen.FileName, System.Text.Encoding.UTF8)
         CommonDialogOpen.Dispose()
         Call List_Preview()
         Me.CmdSelect.Enabled = True
@@ -444,7 +446,9 @@ ErrL:
         tName = DirectoryGet(FName) + RemoveExtension(FileNameGet2(FName)) + ".txt"
 
         If System.IO.File.Exists(tName) Then Kill(tName)
-        Me.RTextBoxL.SaveFile(tName, RichTextBoxStreamType.PlainText)
+        ' Mono's SaveFile writes plain text in the system encoding, ASCII here, which turns Japanese
+        ' words into "?"; CmdFileOpen reads UTF-8.
+        System.IO.File.WriteAllText(tName, Me.RTextBoxL.Text, New System.Text.UTF8Encoding(False))
         If Err.Number <> 0 Then
             MsgBox(Err.Description & "　保存できませんでした")
         Else

@@ -397,6 +397,16 @@ Public Class BracketTests
         応答(保存先 & ".dat")
         fl.CmdSave.PerformClick()
         Assert.EndsWith("保存できませんでした", 見た画面.Last())
+        ' a saved word file opens again with its Japanese words
+        fl.Text1.Text = "東京"
+        fl._CmdAdd_2.PerformClick()
+        応答(保存先 & "2.dat")
+        fl.CmdSave.PerformClick()
+        fl._List1_2.Items.Clear()
+        fl.CmdOpen.PerformClick()
+        応答(保存先 & "2.txt")
+        fl.CmdFileOpen.PerformClick()
+        Assert.Contains("東京", fl._List1_2.Items.Cast(Of Object).Select(Function(o) o.ToString()))
         fl.Close()
 
         画面.試合番号設定.PerformClick()
