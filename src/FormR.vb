@@ -324,8 +324,10 @@ ByVal eventArgs As System.EventArgs)
 
     Private Sub FormR_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         Dim i As Short
-        ' Saved mappings and skip rows are wiped on close and written back only when NextCheck is
-        ' ticked.
+        ' A cancelled file choice closes the form before Load has put the saved values into its
+        ' boxes, so they are left as they were. Otherwise saved mappings and skip rows are wiped on
+        ' close and written back only when NextCheck is ticked.
+        If Not OpenOk Then Exit Sub
         Sv.NextFlg = NextCheck.Checked
         Sv.Nogyo = ""
         For i = 1 To 6
@@ -592,7 +594,7 @@ ByVal eventArgs As System.EventArgs)
                 For l = 1 To 6
                     If Ip(l).kmkstr <> "" Then
                         Ip(l).kmkstr = LineFeedUni(Ip(l).kmkstr)
-                        ImpStrs = Split(Ip(l).kmkstr, vbCrLf)
+                        ImpStrs = Split(Ip(l).kmkstr, vbLf)
                         For c = LBound(ImpStrs) To UBound(ImpStrs)
                             ' Saved "N列目" entries are kept when N is a positive number. Other
                             ' saved entries are kept only if they exactly match a heading of the

@@ -297,6 +297,18 @@ Public Class EntrantTests
         fr.OK.PerformClick()
         Assert.Equal("名前,山田,佐藤,鈴木", 列(2))
         fr.Close()
+        ' settings kept for next time: a slot's two saved columns stay when the heading row is
+        ' chosen again, and the settings survive an import whose file choice is cancelled
+        Sv.NextFlg = True : Ip(5).kmkstr = "所属" & vbCrLf & "シード"
+        fr = 取込(csv)
+        fr.Check1.Checked = False
+        fr.Check1.Checked = True
+        Assert.Equal("所属" & vbCrLf & "シード", fr._TxtIX_5.Text)
+        fr.Close()
+        取込("")
+        Assert.Equal("所属" & vbCrLf & "シード", Ip(5).kmkstr)
+        Sv.NextFlg = False
+        For i As Integer = 1 To 6 : Ip(i).kmkstr = "" : Next
         F7.Close()
     End Sub
 
