@@ -300,9 +300,10 @@ Friend Class FormO
 
         '先頭・末尾チェック
         If MinP <> 1 Or GridView2.RowCount > 1 Then
-            ' Seeds must start at 1 when GridView2 is empty, or else continue right after those already in GridView2. With
-            ' hidden row 0 plus three seeds, RowCount is 4, so a new run must start at 4. With no
-            ' numeric seed at all, MinP stays 32767 and the check fails here.
+            ' Seeds must start at 1 when GridView2 is empty, or else continue right after those
+            ' already in GridView2. With hidden row 0 plus three seeds, RowCount is 4, so a new run
+            ' must start at 4. With no numeric seed at all, MinP stays 32767 and the check fails
+            ' here.
             If MinP <> GridView2.RowCount Then
                 Sheed_Check = False
                 MsgBox("シート番号が連続していません")
